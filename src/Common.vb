@@ -1943,7 +1943,7 @@ Module Common
     '******************************************************************
     Function Create_User() As String
         '******************************************************************
-        '　機能：wiseinユーザー作成
+        '　機能：briladexユーザー作成
         '　引数：
         '　戻値：
         '******************************************************************
@@ -1961,7 +1961,7 @@ Module Common
         p.StartInfo.RedirectStandardOutput = True ' 標準出力をリダイレクト
         p.StartInfo.RedirectStandardInput = False ' 標準入力はリダイレクトしない
         p.StartInfo.CreateNoWindow = True ' コンソール枠の非表示
-        p.StartInfo.Arguments = "/c " & "gsec -user sysdba -pass masterkey -add wisein -pw wisein"
+        p.StartInfo.Arguments = "/c " & "gsec -user sysdba -pass masterkey -add briladex -pw DB_PASSWORD"
         p.Start()
         ' Reading all output before WaitForExit avoids a deadlock when the child fills the
         ' redirected pipe.
@@ -1989,9 +1989,9 @@ Module Common
         Create_DataBase = ""
         If G_Client_Mode Then
         Else
-            If System.IO.File.Exists(GetExeAppPath() & "\database\wisein.fdb") Then
-                Console.Write("wisein.fdb already exist" & vbCrLf)
-                WriteTraceLog(wClassName & "." & wMethodName & " wisein.fdb already exist")
+            If System.IO.File.Exists(GetExeAppPath() & "\database\BRILADEX.fdb") Then
+                Console.Write("BRILADEX.fdb already exist" & vbCrLf)
+                WriteTraceLog(wClassName & "." & wMethodName & " BRILADEX.fdb already exist")
             Else
                 If System.IO.Directory.Exists(GetExeAppPath() & "\database\") Then
                 Else
@@ -2006,7 +2006,7 @@ Module Common
                 p.StartInfo.CreateNoWindow = True ' コンソール枠の非表示
                 ' The CREATE DATABASE statement is piped into isql. SJIS_0208 as the default
                 ' character set lets columns hold Japanese text.
-                p.StartInfo.Arguments = "/c " & "echo create database " & "'" & GetExeAppPath() & "\database\wisein.fdb' " & "user 'wisein' password 'wisein' " & " DEFAULT CHARACTER SET SJIS_0208; | isql -e -m "
+                p.StartInfo.Arguments = "/c " & "echo create database " & "'" & GetExeAppPath() & "\database\BRILADEX.fdb' " & "user 'briladex' password 'DB_PASSWORD' " & " DEFAULT CHARACTER SET SJIS_0208; | isql -e -m "
                 p.Start()
                 Dim result As String = p.StandardOutput.ReadToEnd()
                 Console.Write(result & vbCrLf)

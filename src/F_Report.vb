@@ -1,0 +1,5 @@
+Public Class F_Report
+    Inherits Form
+    Friend WithEvents TextBox_ID As New TextBox
+    Friend WithEvents Label_Place As New Label
+End Class

@@ -1,0 +1,103 @@
+Imports System.Diagnostics
+Imports System.IO
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' A database of each test's own: made through the Firebird server as briladex, then the program
+''' itself (SafetyManager6.exe, started on it with host:path) creates and seeds its tables.
+''' </summary>
+Public Module TestDb
+    Public ReadOnly Root As String = "/tmp/sm6-tests"
+
+    Public Function NewDatabase(ByVal name As String) As String
+        Dim dir As String = Path.Combine(Root, name)
+        If Directory.Exists(dir) Then Directory.Delete(dir, True)
+        Directory.CreateDirectory(dir)
+        Run("chown", "firebird:firebird " & dir)
+        Dim db As String = Path.Combine(dir, "BRILADEX.fdb")
+        Run("isql-fb", "-q", "create database 'localhost:" & db & "' user 'briladex' password 'DB_PASSWORD' DEFAULT CHARACTER SET SJIS_0208;")
+        Return db
+    End Function
+
+    ''' <summary>Starts the program on db, waits until its start has stored FIRSTDATE, and ends it.</summary>
+    Public Function StartProgram(ByVal db As String) As String
+        Dim exe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SafetyManager6.exe")
+        Dim p As Process = Process.Start(New ProcessStartInfo("mono", exe & " localhost:" & db) With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .WorkingDirectory = Path.GetDirectoryName(exe)})
+        Dim output As New System.Text.StringBuilder
+        AddHandler p.OutputDataReceived, Sub(s, e)
+                                             SyncLock output
+                                                 output.AppendLine(e.Data)
+                                             End SyncLock
+                                         End Sub
+        p.BeginOutputReadLine()
+        UseDatabase(db)
+        Dim sw As Stopwatch = Stopwatch.StartNew()
+        Try
+            Do While sw.Elapsed.TotalSeconds < 90
+                Threading.Thread.Sleep(500)
+                Try
+                    If Count("select count(*) from t_config where key1 = 'LICENSE' and key2 = 'FIRSTDATE'") > 0 Then
+                        Threading.Thread.Sleep(1500)
+                        Exit Do
+                    End If
+                Catch ex As Exception
+                End Try
+            Loop
+        Finally
+            If Not p.HasExited Then p.Kill()
+            p.WaitForExit()
+        End Try
+        SyncLock output
+            Return output.ToString()
+        End SyncLock
+    End Function
+
+    Public Sub UseDatabase(ByVal db As String)
+        G_cst = "SERVER=localhost; DATABASE=localhost:" & db & ";CHARSET=SJIS_0208;UID=briladex; PWD=DB_PASSWORD"
+    End Sub
+
+    ''' <summary>A started database, with the program's arrays loaded as its start loads them.</summary>
+    Public Function LoadedDatabase(ByVal name As String) As String
+        Dim db As String = NewDatabase(name)
+        StartProgram(db)
+        UseDatabase(db)
+        Reload()
+        Return db
+    End Function
+
+    Public Sub Reload()
+        InitialDataGet()
+        G_Menu_Setting = "1,1,0,0,1,1"
+        Assert.True(GetPlace() And GetMember() And GetTarget() And GetGroup() And GetGen() And GetAffiliation())
+    End Sub
+
+    Public Function Exec(ByVal sql As String) As ADODB.Recordset
+        Dim cn As New ADODB.Connection
+        cn.Open(G_cst)
+        Try
+            Return cn.Execute(sql)
+        Finally
+            cn.Close()
+        End Try
+    End Function
+
+    Public Function Count(ByVal sql As String) As Integer
+        Return CInt(Exec(sql).Fields("count").Value)
+    End Function
+
+    Public Function Scalar(ByVal sql As String) As String
+        Dim rs As ADODB.Recordset = Exec("select " & sql)
+        Return If(rs.EOF, Nothing, rs.Fields("V").Value.ToString())
+    End Function
+
+    Private Sub Run(ByVal file As String, ByVal args As String, Optional ByVal input As String = Nothing)
+        Dim p As Process = Process.Start(New ProcessStartInfo(file, args) With {.UseShellExecute = False, .RedirectStandardInput = input IsNot Nothing})
+        If input IsNot Nothing Then
+            p.StandardInput.WriteLine(input)
+            p.StandardInput.Close()
+        End If
+        p.WaitForExit()
+    End Sub
+End Module
