@@ -1070,8 +1070,8 @@ Module Common
             wSQL = wSQL & "Generation_Code, "
             wSQL = wSQL & "Generation_Name, "
             wSQL = wSQL & "Master_Division, "
-            wSQL = wSQL & "CAST(Start_Date as char(10)) as Start_Date, "
-            wSQL = wSQL & "CAST(End_Date as char(10)) as End_Date "
+            wSQL = wSQL & "CAST(CAST(Start_Date as DATE) as char(10)) as Start_Date, "
+            wSQL = wSQL & "CAST(CAST(End_Date as DATE) as char(10)) as End_Date "
             wSQL = wSQL & "from T_Generation  "
             Console.Write(wSQL & vbCrLf)
             WriteTraceLog(wClassName & "." & wMethodName & " " & wSQL)

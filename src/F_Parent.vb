@@ -366,7 +366,7 @@ Public Class F_Parent
             tmp_sql = tmp_sql & "ON T_RECORD.TARGET_CODE = T_TARGET.TARGET_CODE "
             tmp_sql = tmp_sql & "WHERE "
             tmp_sql = tmp_sql & "( T_RECORD.ENTERS_DATE IS NULL OR T_RECORD.EXIT_DATE < CURRENT_TIMESTAMP) and "
-            tmp_sql = tmp_sql & "t_record.GENERATION_CODE = '" & Replace(Convert.ToString(Generation_Code), "'", "''") & "' and "
+            tmp_sql = tmp_sql & "T_MEMBER.GENERATION_CODE = '" & Replace(Convert.ToString(Generation_Code), "'", "''") & "' and "
             tmp_sql = tmp_sql & "t_affiliation.Group_ID = '" & Replace(Convert.ToString(Group_Id), "'", "''") & "' "
             tmp_sql = tmp_sql & " GROUP BY "
             tmp_sql = tmp_sql & "T_GENERATION.GENERATION_CODE "

@@ -11,8 +11,7 @@ Public Module TestDb
     Public ReadOnly Root As String = "/tmp/sm6-tests"
 
     Public Function NewDatabase(ByVal name As String) As String
-        Dim dir As String = Path.Combine(Root, name)
-        If Directory.Exists(dir) Then Directory.Delete(dir, True)
+        Dim dir As String = Path.Combine(Root, name & "-" & Guid.NewGuid().ToString("N").Substring(0, 8))
         Directory.CreateDirectory(dir)
         Run("chown", "firebird:firebird " & dir)
         Dim db As String = Path.Combine(dir, "BRILADEX.fdb")
@@ -69,7 +68,15 @@ Public Module TestDb
 
     Public Sub Reload()
         InitialDataGet()
-        G_Menu_Setting = "1,1,0,0,1,1"
+        ' GetExeAppPath() is "" under the test runner: the texts come from the exe's own Label.ini
+        Dim ini As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Label.ini")
+        For i As Integer = 0 To 49
+            G_MessageArry(i) = GetIni("MESSAGE", "M" & i.ToString("00"), "", ini)
+        Next
+        For i As Integer = 0 To 999
+            G_LabelArry(i) = GetIni("LABEL", "L" & i.ToString("000"), "", ini)
+        Next
+        G_Menu_Setting = GetIni("SYSTEM", "S07", "", ini)
         Assert.True(GetPlace() And GetMember() And GetTarget() And GetGroup() And GetGen() And GetAffiliation())
     End Sub
 
@@ -100,4 +107,24 @@ Public Module TestDb
         End If
         p.WaitForExit()
     End Sub
+End Module
+
+''' <summary>A generation of this year, a group with both mail templates and two members in it.</summary>
+Friend Module Roster
+    Public Sub AddRoster()
+        Exec("insert into t_generation values ('G1', '2026年度', 'True', '" & Now.AddDays(-10).ToString("yyyy/MM/dd") & "', '" & Now.AddDays(300).ToString("yyyy/MM/dd") & "')")
+        Exec("insert into t_group values ('GR1', '作業班', '{NAME}さん{IO}', '{DATE} {TIME} {I:入室しました}{O:退室しました} 滞在{STAY}分 {POINT}点', '未入室 {NAME}', '{NAME}さんは本日まだ入室していません')")
+        AddMember("M001", "山田 太郎", "yamada@example.com")
+        AddMember("M002", "佐藤 花子", "sato@example.com")
+    End Sub
+
+    Public Sub AddMember(ByVal id As String, ByVal name As String, ByVal mail As String)
+        Exec("insert into t_member (Generation_Code, Personal_ID, name, Mail_Address, Birthday, Mail_Trans_Division, Title, Title_Position, Total_Stamp, limit_time, ruiseki_time, chouka_time) " &
+             "values ('G1', '" & id & "', '" & name & "', '" & mail & "', '1990/01/01', 'True', '', 'False', 0, 600, 0, 0)")
+        Exec("insert into t_affiliation values ('GR1', 'G1', '" & id & "', 'True')")
+    End Sub
+
+    Public Function Member(ByVal id As String) As Struct_Member
+        Return G_MemberArray(SearchMember("G1", id) - 1)
+    End Function
 End Module
