@@ -1704,7 +1704,7 @@ Module Common
             ' ﾋﾟﾝ止めしないとGCの影響を受ける
             Felica2.gchSystemCode = System.Runtime.InteropServices.GCHandle.Alloc(byttmpSystemCode, System.Runtime.InteropServices.GCHandleType.Pinned)
             ' 配列の先頭のメモリ番地を設定
-            PollingInfo.lngSystemCode = Felica2.gchSystemCode.AddrOfPinnedObject().ToInt32
+            PollingInfo.lngSystemCode = Felica2.gchSystemCode.AddrOfPinnedObject()
             ' 排他制御
             PollingInfo.bytTimeSlot = 0
             ' ｶｰﾄﾞｲﾝﾌｫﾒｰｼｮﾝ
@@ -1717,10 +1717,10 @@ Module Common
             Dim byttmpIdm(7) As Byte '変換されたIDm(1つのｶｰﾄﾞ)を格納する配列
             Dim byttmpPmm(7) As Byte '変換されたPMm(1つのｶｰﾄﾞ)を格納する配列
             Felica2.gchCardIdm = System.Runtime.InteropServices.GCHandle.Alloc(byttmpIdm, System.Runtime.InteropServices.GCHandleType.Pinned)
-            ' ToInt32 throws OverflowException when the address does not fit in 32 bits.
-            CardInformation.lngCardIdm = Felica2.gchCardIdm.AddrOfPinnedObject().ToInt32
+            ' The addresses are IntPtr, so they stay whole in a 64-bit process.
+            CardInformation.lngCardIdm = Felica2.gchCardIdm.AddrOfPinnedObject()
             Felica2.gchCardPmm = System.Runtime.InteropServices.GCHandle.Alloc(byttmpPmm, System.Runtime.InteropServices.GCHandleType.Pinned)
-            CardInformation.lngCardPmm = Felica2.gchCardPmm.AddrOfPinnedObject().ToInt32
+            CardInformation.lngCardPmm = Felica2.gchCardPmm.AddrOfPinnedObject()
             'ｶｰﾄﾞﾊﾟﾗﾒｰﾀ
             intReturnCode = Felica1.PollingAndGetCardInformation(PollingInfo, bytCardCount(0), CardInformation)
             If intReturnCode = 0 Then '失敗
@@ -2283,5 +2283,25 @@ Module Common
             cn.RollbackTrans()
             WriteTraceLog(wClassName & "." & wMethodName & " [GetRuikeiTime]エラー" & ex.ToString)
         End Try
+    End Function
+    '******************************************************************
+    Function ExecuteCommand(ByVal cn As ADODB.Connection, ByVal wSQL As String, ByVal ParamArray wValues() As Object) As ADODB.Recordset
+        '　機能：パラメータ付きSQLの実行（値は ? の順に渡す）
+        '　引数：接続,SQL,値
+        '　戻値：結果
+        '******************************************************************
+        Dim st As New StackTrace(False)
+        '呼出し元のクラス名とメソッド名
+        Dim wClassName As String = st.GetFrame(1).GetMethod.ReflectedType.FullName
+        Dim wMethodName As String = st.GetFrame(1).GetMethod.Name
+        Console.Write(wSQL & vbCrLf)
+        WriteTraceLog(wClassName & "." & wMethodName & " " & wSQL)
+        Dim cmd As New ADODB.Command
+        cmd.ActiveConnection = cn
+        cmd.CommandText = wSQL
+        For Each wValue As Object In wValues
+            cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adVarChar, ADODB.ParameterDirectionEnum.adParamInput, 255, wValue))
+        Next
+        Return cmd.Execute()
     End Function
 End Module

@@ -166,8 +166,8 @@ Public Structure StructureAppendKeyList2
     Public lngServiceKeyList2 As Integer
 End Structure
 Public Structure StructureCardInformation
-    Public lngCardIdm As Integer
-    Public lngCardPmm As Integer
+    Public lngCardIdm As IntPtr
+    Public lngCardPmm As IntPtr
 End Structure
 
 Public Structure StructureKeyExchangeInformation
@@ -212,7 +212,7 @@ Public Structure StructureKeyList
 End Structure
 
 Public Structure StructurePolling
-    Public lngSystemCode As Integer
+    Public lngSystemCode As IntPtr
     Public bytTimeSlot As Byte
 End Structure
 

@@ -67,6 +67,10 @@ Public Module TestDb
     End Function
 
     Public Sub Reload()
+        ' settings that no row of t_config sets go back to their start values, as in a new process
+        For Each f As Reflection.FieldInfo In GetType(F_Parent).Assembly.GetType("SafetyManager6.Define").GetFields()
+            If Not f.IsLiteral And Not f.FieldType.IsArray And f.Name <> "G_cst" Then f.SetValue(Nothing, Nothing)
+        Next
         InitialDataGet()
         ' GetExeAppPath() is "" under the test runner: the texts come from the exe's own Label.ini
         Dim ini As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Label.ini")
@@ -78,6 +82,13 @@ Public Module TestDb
         Next
         G_Menu_Setting = GetIni("SYSTEM", "S07", "", ini)
         Assert.True(GetPlace() And GetMember() And GetTarget() And GetGroup() And GetGen() And GetAffiliation())
+    End Sub
+
+    Public Sub Settings(ByVal key1 As String, ByVal ParamArray keyValues() As String)
+        For i As Integer = 0 To keyValues.Length - 1 Step 2
+            Assert.True(SetConfig(key1, keyValues(i), keyValues(i + 1), ""))
+        Next
+        Reload()
     End Sub
 
     Public Function Exec(ByVal sql As String) As ADODB.Recordset
