@@ -21,6 +21,8 @@ Public Class F_Douji_Mail
         G_DoujiMailSubject = TextBox_Subject.Text
         G_DoujiMailBody = TextBox_Body.Text
         G_DoujiMail = True
+        ' mono closes a modal dialog as soon as its DialogResult is set, before this handler runs
+        Me.Close()
 
     End Sub
 

@@ -196,10 +196,10 @@ Public Class F_Operation
             Dim frm As New F_Message
             frm.ShowDialog(Me)
         End If
-        Dim wText As String = ReplaceMessage(G_Enters_Message, wMember, "I", wNow.ToString("yyyy/MM/dd"), wNow.ToString("HH:mm:ss"), 0, 0, If(wIndex = 0, -1, 0))
+        Dim wText As String = ReplaceMessage("" & G_Enters_Message, wMember, "I", wNow.ToString("yyyy/MM/dd"), wNow.ToString("HH:mm:ss"), 0, 0, If(wIndex = 0, -1, 0))
         '誕生日
         If G_Birthday_Message_Trans And wMember.Birthday.Month = wNow.Month And wMember.Birthday.Day = wNow.Day And wIndex > 0 Then
-            wText = wText & vbCrLf & ReplaceMessage(G_Birthday_Message, wMember, "I", wNow.ToString("yyyy/MM/dd"), wNow.ToString("HH:mm:ss"), 0, 0, 0)
+            wText = wText & vbCrLf & ReplaceMessage("" & G_Birthday_Message, wMember, "I", wNow.ToString("yyyy/MM/dd"), wNow.ToString("HH:mm:ss"), 0, 0, 0)
         End If
         ShowResult(wText, G_Enters_BGColor, G_Enters_FontSize)
         Sound(G_Enters_Sound)
@@ -250,10 +250,10 @@ Public Class F_Operation
         Dim wTime As String = wNow.ToString("HH:mm:ss")
         Dim wMode As Integer = If(wIndex = 0, -1, 0)
         If G_Dis_Enters_Mode Then
-            Dim wText As String = If(G_DisREcord = "002", G_Dis_Enters_Message, G_Dis_Exit_Message)
+            Dim wText As String = "" & If(G_DisREcord = "002", G_Dis_Enters_Message, G_Dis_Exit_Message)
             ShowResult(ReplaceMessage(wText, wMember, "O", wDate, wTime, wStay, wStamp, wMode), G_Dis_BGColor, G_Dis_FontSize)
         Else
-            ShowResult(ReplaceMessage(G_Exit_Message, wMember, "O", wDate, wTime, wStay, wStamp, wMode), G_Exit_BGColor, G_Exit_FontSize)
+            ShowResult(ReplaceMessage("" & G_Exit_Message, wMember, "O", wDate, wTime, wStay, wStamp, wMode), G_Exit_BGColor, G_Exit_FontSize)
         End If
         Sound(G_Exit_Sound)
         If G_Enters_Mail_Trans And wIndex > 0 Then

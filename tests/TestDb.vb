@@ -139,3 +139,17 @@ Friend Module Roster
         Return G_MemberArray(SearchMember("G1", id) - 1)
     End Function
 End Module
+
+''' <summary>Answers a modal dialog: a timer ticks inside its message loop and hands the dialog to answer.</summary>
+Public Module Dialogs
+    Public Sub WhenShown(Of T As Form)(ByVal answer As Action(Of T))
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim dialog As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(d) d.Visible)
+                                   If dialog Is Nothing Then Exit Sub
+                                   timer.Stop()
+                                   answer(dialog)
+                               End Sub
+        timer.Start()
+    End Sub
+End Module
