@@ -156,6 +156,7 @@ Partial Class F_Config
         Me.TabControl1.Controls.Add(Me.TabPage_Member)
         Me.TabControl1.Location = New System.Drawing.Point(8, 8)
         Me.TabControl1.SelectedIndex = 0
+        Me.TabControl1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.TabControl1.Size = New System.Drawing.Size(1200, 700)
         Me.TabControl1.Name = "TabControl1"
         Me.TabControl1.TabIndex = 0
@@ -187,6 +188,7 @@ Partial Class F_Config
         Me.TabPage_Basic.Controls.Add(Me.Label_NotEntClient)
         Me.TabPage_Basic.Controls.Add(Me.TextBox_NotEntClient)
         Me.TabPage_Basic.Controls.Add(Me.CheckBox_NotEntSend)
+        Me.TabPage_Basic.AutoScroll = True
         Me.TabPage_Basic.Location = New System.Drawing.Point(4, 25)
         Me.TabPage_Basic.Size = New System.Drawing.Size(1192, 671)
         Me.TabPage_Basic.UseVisualStyleBackColor = True
@@ -259,6 +261,7 @@ Partial Class F_Config
         Me.TabPage_Operation.Controls.Add(Me.Grid_T_TARGET)
         Me.TabPage_Operation.Controls.Add(Me.Label_T_PLACE)
         Me.TabPage_Operation.Controls.Add(Me.Grid_T_PLACE)
+        Me.TabPage_Operation.AutoScroll = True
         Me.TabPage_Operation.Location = New System.Drawing.Point(4, 25)
         Me.TabPage_Operation.Size = New System.Drawing.Size(1192, 671)
         Me.TabPage_Operation.UseVisualStyleBackColor = True
@@ -275,6 +278,7 @@ Partial Class F_Config
         Me.TabPage_Gen.Controls.Add(Me.Grid_T_GROUP)
         Me.TabPage_Gen.Controls.Add(Me.Label_T_CALENDAR)
         Me.TabPage_Gen.Controls.Add(Me.Grid_T_CALENDAR)
+        Me.TabPage_Gen.AutoScroll = True
         Me.TabPage_Gen.Location = New System.Drawing.Point(4, 25)
         Me.TabPage_Gen.Size = New System.Drawing.Size(1192, 671)
         Me.TabPage_Gen.UseVisualStyleBackColor = True
@@ -291,6 +295,7 @@ Partial Class F_Config
         Me.TabPage_Member.Controls.Add(Me.Grid_T_AFFILIATION)
         Me.TabPage_Member.Controls.Add(Me.Label_T_MESSAGE)
         Me.TabPage_Member.Controls.Add(Me.Grid_T_MESSAGE)
+        Me.TabPage_Member.AutoScroll = True
         Me.TabPage_Member.Location = New System.Drawing.Point(4, 25)
         Me.TabPage_Member.Size = New System.Drawing.Size(1192, 671)
         Me.TabPage_Member.UseVisualStyleBackColor = True
@@ -425,6 +430,7 @@ Partial Class F_Config
         Me.NumericUpDown_SmtpPort.Location = New System.Drawing.Point(220, 175)
         Me.NumericUpDown_SmtpPort.Maximum = New Decimal(New Integer() {65535, 0, 0, 0})
         Me.NumericUpDown_SmtpPort.Name = "NumericUpDown_SmtpPort"
+        Me.NumericUpDown_SmtpPort.Value = New Decimal(New Integer() {25, 0, 0, 0})
         Me.NumericUpDown_SmtpPort.Size = New System.Drawing.Size(120, 24)
         Me.NumericUpDown_SmtpPort.TabIndex = 13
         Me.NumericUpDown_SmtpPort.Tag = "MAIL/SMTPPORT"
@@ -769,6 +775,7 @@ Partial Class F_Config
         Me.NumericUpDown_MaxCapa.Location = New System.Drawing.Point(460, 220)
         Me.NumericUpDown_MaxCapa.Maximum = New Decimal(New Integer() {99999, 0, 0, 0})
         Me.NumericUpDown_MaxCapa.Name = "NumericUpDown_MaxCapa"
+        Me.NumericUpDown_MaxCapa.Value = New Decimal(New Integer() {9999, 0, 0, 0})
         Me.NumericUpDown_MaxCapa.Size = New System.Drawing.Size(100, 24)
         Me.NumericUpDown_MaxCapa.TabIndex = 26
         Me.NumericUpDown_MaxCapa.Tag = "OPERATION/MAX_CAPA"
@@ -788,6 +795,7 @@ Partial Class F_Config
         Me.NumericUpDown_MaxCapaCloseSec.Location = New System.Drawing.Point(460, 250)
         Me.NumericUpDown_MaxCapaCloseSec.Maximum = New Decimal(New Integer() {99999, 0, 0, 0})
         Me.NumericUpDown_MaxCapaCloseSec.Name = "NumericUpDown_MaxCapaCloseSec"
+        Me.NumericUpDown_MaxCapaCloseSec.Value = New Decimal(New Integer() {3, 0, 0, 0})
         Me.NumericUpDown_MaxCapaCloseSec.Size = New System.Drawing.Size(100, 24)
         Me.NumericUpDown_MaxCapaCloseSec.TabIndex = 28
         Me.NumericUpDown_MaxCapaCloseSec.Tag = "OPERATION/MAX_CAPA_CLOSE_SEC"
@@ -807,6 +815,7 @@ Partial Class F_Config
         Me.NumericUpDown_StampTimeSpan.Location = New System.Drawing.Point(460, 280)
         Me.NumericUpDown_StampTimeSpan.Maximum = New Decimal(New Integer() {99999, 0, 0, 0})
         Me.NumericUpDown_StampTimeSpan.Name = "NumericUpDown_StampTimeSpan"
+        Me.NumericUpDown_StampTimeSpan.Value = New Decimal(New Integer() {15, 0, 0, 0})
         Me.NumericUpDown_StampTimeSpan.Size = New System.Drawing.Size(100, 24)
         Me.NumericUpDown_StampTimeSpan.TabIndex = 30
         Me.NumericUpDown_StampTimeSpan.Tag = "OPERATION/STAMP_TIMESPAN"
@@ -826,6 +835,7 @@ Partial Class F_Config
         Me.NumericUpDown_StampInterval.Location = New System.Drawing.Point(460, 310)
         Me.NumericUpDown_StampInterval.Maximum = New Decimal(New Integer() {99999, 0, 0, 0})
         Me.NumericUpDown_StampInterval.Name = "NumericUpDown_StampInterval"
+        Me.NumericUpDown_StampInterval.Value = New Decimal(New Integer() {1, 0, 0, 0})
         Me.NumericUpDown_StampInterval.Size = New System.Drawing.Size(100, 24)
         Me.NumericUpDown_StampInterval.TabIndex = 32
         Me.NumericUpDown_StampInterval.Tag = "OPERATION/STAMP_INTERVAL"
@@ -1233,6 +1243,7 @@ Partial Class F_Config
         Me.Button_Save.TabIndex = 1
         Me.Button_Save.Tag = "L540"
         Me.Button_Save.Text = "保存"
+        Me.Button_Save.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.Button_Save.BackColor = System.Drawing.Color.SkyBlue
         Me.Button_Save.UseVisualStyleBackColor = False
         '
@@ -1244,6 +1255,7 @@ Partial Class F_Config
         Me.Button_Close.TabIndex = 2
         Me.Button_Close.Tag = "L549"
         Me.Button_Close.Text = "閉じる"
+        Me.Button_Close.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.Button_Close.BackColor = System.Drawing.Color.SkyBlue
         Me.Button_Close.UseVisualStyleBackColor = False
         '
@@ -1258,6 +1270,7 @@ Partial Class F_Config
         Me.Font = New System.Drawing.Font("Meiryo UI", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Name = "F_Config"
         Me.Text = "設定"
+        Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
         CType(Me.NumericUpDown_SmtpPort, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.NumericUpDown_MaxCapa, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.NumericUpDown_MaxCapaCloseSec, System.ComponentModel.ISupportInitialize).EndInit()

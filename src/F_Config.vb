@@ -72,7 +72,8 @@ Public Class F_Config
         If TypeOf c Is CheckBox Then
             CType(c, CheckBox).Checked = (UCase(wValue) = "TRUE")
         ElseIf TypeOf c Is NumericUpDown Then
-            CType(c, NumericUpDown).Value = If(IsNumeric(wValue), CDec(wValue), 0)
+            '設定の無い値はデザイナーの既定値のまま
+            If IsNumeric(wValue) Then CType(c, NumericUpDown).Value = CDec(wValue)
         ElseIf TypeOf c Is ComboBox Then
             CType(c, ComboBox).SelectedItem = If(IsNumeric(wValue), CInt(wValue), 24)
             If CType(c, ComboBox).SelectedIndex < 0 Then CType(c, ComboBox).SelectedItem = 24

@@ -108,6 +108,7 @@ Partial Class F_Report
         'DataGridView_Report
         '
         Me.DataGridView_Report.AllowUserToAddRows = False
+        Me.DataGridView_Report.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.DataGridView_Report.AllowUserToDeleteRows = False
         Me.DataGridView_Report.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DataGridView_Report.Location = New System.Drawing.Point(12, 48)
@@ -118,6 +119,7 @@ Partial Class F_Report
         '
         'TextBox_File
         '
+        Me.TextBox_File.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.TextBox_File.Location = New System.Drawing.Point(12, 620)
         Me.TextBox_File.Name = "TextBox_File"
         Me.TextBox_File.ReadOnly = True
@@ -127,6 +129,7 @@ Partial Class F_Report
         'Button_Export
         '
         Me.Button_Export.BackColor = System.Drawing.Color.SkyBlue
+        Me.Button_Export.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.Button_Export.Location = New System.Drawing.Point(620, 618)
         Me.Button_Export.Name = "Button_Export"
         Me.Button_Export.Size = New System.Drawing.Size(120, 28)
@@ -153,6 +156,7 @@ Partial Class F_Report
         Me.Font = New System.Drawing.Font("Meiryo UI", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Name = "F_Report"
         Me.Text = "レポート"
+        Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
         CType(Me.DataGridView_Report, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
