@@ -2285,6 +2285,14 @@ Module Common
         End Try
     End Function
     '******************************************************************
+    Function ToColor(ByVal wColor As String) As Color
+        '　機能："R,G,B" の色 (読めなければ白)
+        '******************************************************************
+        Dim StrX() As String = Split(wColor & ",,", ",")
+        If Not (IsNumeric(StrX(0)) And IsNumeric(StrX(1)) And IsNumeric(StrX(2))) Then Return Color.White
+        Return Color.FromArgb(Integer.Parse(StrX(0)), Integer.Parse(StrX(1)), Integer.Parse(StrX(2)))
+    End Function
+    '******************************************************************
     Function ExecuteCommand(ByVal cn As ADODB.Connection, ByVal wSQL As String, ByVal ParamArray wValues() As Object) As ADODB.Recordset
         '　機能：パラメータ付きSQLの実行（値は ? の順に渡す）
         '　引数：接続,SQL,値

@@ -78,8 +78,7 @@ Public Class F_Config
             CType(c, ComboBox).SelectedItem = If(IsNumeric(wValue), CInt(wValue), 24)
             If CType(c, ComboBox).SelectedIndex < 0 Then CType(c, ComboBox).SelectedItem = 24
         ElseIf c.Name Like "*BGColor" Then
-            Dim StrX() As String = Split(wValue & ",,", ",")
-            c.BackColor = If(IsNumeric(StrX(0)) And IsNumeric(StrX(1)) And IsNumeric(StrX(2)), Color.FromArgb(CInt(StrX(0)), CInt(StrX(1)), CInt(StrX(2))), Color.White)
+            c.BackColor = ToColor(wValue)
         Else
             c.Text = wValue
         End If

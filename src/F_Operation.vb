@@ -143,16 +143,7 @@ Public Class F_Operation
             End If
         End If
         '上限時間
-        If G_Limit_Check = "TRUE" Then
-            Dim wRuikei, wChouka As Double
-            Dim wLimit As Boolean = False
-            GetRuikeiTime(wMember.Generation_Code, wMember.Personal_ID, wNow, wNow, wRuikei, wChouka, wLimit, False)
-            If wLimit Then
-                G_Linit_Mode = 1
-                Dim frm As New F_LimitTime
-                frm.ShowDialog(Me)
-            End If
-        End If
+        LimitTime(cn, wMember, wNow, wNow, False)
         '対象
         Dim wTarget As Object = DBNull.Value
         G_TargetMemo1 = "" : G_TargetMemo2 = "" : G_TargetMemo3 = "" : G_TargetMemo4 = "" : G_TargetMemo5 = ""
@@ -234,18 +225,7 @@ Public Class F_Operation
             G_MemberArray(wIndex - 1).Total_Stamp = G_MemberArray(wIndex - 1).Total_Stamp + wStamp
         End If
         '上限時間
-        If G_Limit_Check = "TRUE" Then
-            Dim wRuikei, wChouka As Double
-            Dim wLimit As Boolean = False
-            GetRuikeiTime(wMember.Generation_Code, wMember.Personal_ID, wEnters, wNow, wRuikei, wChouka, wLimit, True)
-            ExecuteCommand(cn, "update T_MEMBER set ruiseki_time = coalesce(ruiseki_time, 0) + ?, chouka_time = coalesce(chouka_time, 0) + ? where Generation_Code = ? and Personal_ID = ?",
-                           wRuikei, wChouka, wMember.Generation_Code, wMember.Personal_ID)
-            If wLimit Then
-                G_Linit_Mode = 2
-                Dim frm As New F_LimitTime
-                frm.ShowDialog(Me)
-            End If
-        End If
+        LimitTime(cn, wMember, wEnters, wNow, True)
         Dim wDate As String = wNow.ToString("yyyy/MM/dd")
         Dim wTime As String = wNow.ToString("HH:mm:ss")
         Dim wMode As Integer = If(wIndex = 0, -1, 0)
@@ -258,6 +238,23 @@ Public Class F_Operation
         Sound(G_Exit_Sound)
         If G_Enters_Mail_Trans And wIndex > 0 Then
             Mail_Send({wMember, Nothing}, "", "", "O", wDate, wTime, wStay, wStamp)
+        End If
+    End Sub
+
+    '上限時間 (入室時は到達の確認、退室時は滞在を累積に加える)
+    Private Sub LimitTime(ByVal cn As ADODB.Connection, ByVal wMember As Struct_Member, ByVal wStart As DateTime, ByVal wFinish As DateTime, ByVal wExit As Boolean)
+        If G_Limit_Check <> "TRUE" Then Exit Sub
+        Dim wRuikei, wChouka As Double
+        Dim wLimit As Boolean = False
+        GetRuikeiTime(wMember.Generation_Code, wMember.Personal_ID, wStart, wFinish, wRuikei, wChouka, wLimit, wExit)
+        If wExit Then
+            ExecuteCommand(cn, "update T_MEMBER set ruiseki_time = coalesce(ruiseki_time, 0) + ?, chouka_time = coalesce(chouka_time, 0) + ? where Generation_Code = ? and Personal_ID = ?",
+                           wRuikei, wChouka, wMember.Generation_Code, wMember.Personal_ID)
+        End If
+        If wLimit Then
+            G_Linit_Mode = If(wExit, 2, 1)
+            Dim frm As New F_LimitTime
+            frm.ShowDialog(Me)
         End If
     End Sub
 
@@ -280,12 +277,6 @@ Public Class F_Operation
         Label_Result.BackColor = ToColor(wColor)
         Label_Result.Font = New Font(Label_Result.Font.FontFamily, CSng(wSize))
     End Sub
-
-    Private Function ToColor(ByVal wColor As String) As Color
-        Dim StrX() As String = Split(wColor & ",,", ",")
-        If Not (IsNumeric(StrX(0)) And IsNumeric(StrX(1)) And IsNumeric(StrX(2))) Then Return Color.White
-        Return Color.FromArgb(Integer.Parse(StrX(0)), Integer.Parse(StrX(1)), Integer.Parse(StrX(2)))
-    End Function
 
     '効果音 (再生できなくても登録は続ける)
     Private Sub Sound(ByVal wFile As String)
