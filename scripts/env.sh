@@ -5,7 +5,7 @@
 set -e
 ROOT=$(cd "$(dirname "${BASH_SOURCE[0]}")/.." && pwd)
 OUT="$ROOT/src/bin/Debug"
-PKGS="mono-devel libmono-i18n-cjk4.0-cil xvfb xauth firebird3.0-server firebird3.0-utils gcc locales fonts-ipafont-gothic python3-aiosmtpd"
+PKGS="mono-devel libmono-i18n-cjk4.0-cil xvfb xauth firebird3.0-server firebird3.0-utils gcc locales fonts-ipafont-gothic python3-aiosmtpd xdotool"
 missing=$(for p in $PKGS; do dpkg-query -W -f='${Status}\n' "$p" 2>/dev/null | grep -q "ok installed" || echo "$p"; done)
 if [ -n "$missing" ]; then
   apt-get update -qq

@@ -6,7 +6,9 @@ Public Class StartTests
     <Fact>
     Public Sub FirstStartCreatesTablesSeedsAndShowsLabels()
         Dim db As String = NewDatabase("start")
-        Dim output As String = StartProgram(db)
+        Dim title As String = Nothing
+        Dim output As String = StartProgram(db, Sub() title = Xdotool("getwindowname " & Xdotool("search --name ^SafetyManager6")))
+        Assert.StartsWith("SafetyManager6 入退室管理", title)
         Assert.Equal(12, Count("select count(*) from RDB$RELATIONS where RDB$SYSTEM_FLAG = 0"))
         Assert.Equal(40, Count("select count(*) from t_target"))
         Assert.Equal("MANAGER", Scalar("value1 as v from t_config where key1 = 'SYSTEM' and key2 = 'USER'"))
@@ -38,4 +40,11 @@ Public Class StartTests
         Assert.Equal(-10, CheckLicense())
         Assert.False(G_License)
     End Sub
+
+    Private Function Xdotool(ByVal args As String) As String
+        Dim p As Process = Process.Start(New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim text As String = p.StandardOutput.ReadToEnd()
+        p.WaitForExit()
+        Return text.Trim()
+    End Function
 End Class

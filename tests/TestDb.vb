@@ -19,8 +19,8 @@ Public Module TestDb
         Return db
     End Function
 
-    ''' <summary>Starts the program on db, waits until its start has stored FIRSTDATE, and ends it.</summary>
-    Public Function StartProgram(ByVal db As String) As String
+    ''' <summary>Starts the program on db, waits until its start has stored FIRSTDATE, runs whileRunning, and ends it.</summary>
+    Public Function StartProgram(ByVal db As String, Optional ByVal whileRunning As Action = Nothing) As String
         Dim exe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SafetyManager6.exe")
         Dim p As Process = Process.Start(New ProcessStartInfo("mono", exe & " localhost:" & db) With {
             .UseShellExecute = False, .RedirectStandardOutput = True, .WorkingDirectory = Path.GetDirectoryName(exe)})
@@ -39,6 +39,7 @@ Public Module TestDb
                 Try
                     If Count("select count(*) from t_config where key1 = 'LICENSE' and key2 = 'FIRSTDATE'") > 0 Then
                         Threading.Thread.Sleep(1500)
+                        If whileRunning IsNot Nothing Then whileRunning()
                         Exit Do
                     End If
                 Catch ex As Exception
