@@ -108,7 +108,7 @@ Public Class F_Config
         wGrid.Columns.Clear()
         For Each wColumn As String In GridColumns(wGrid)
             Dim wName As String = Split(wColumn, ":")(0)
-            Dim wType As String = Mid(wColumn & ":", Len(wName) + 2, 1)
+            Dim wType As String = Split(wColumn & ":", ":")(1)
             If wType = "B" Or wType = "T" Then
                 wGrid.Columns.Add(New DataGridViewCheckBoxColumn With {.Name = wName, .HeaderText = wName})
             Else
@@ -149,7 +149,7 @@ Public Class F_Config
             Dim wValues(UBound(wColumns)) As Object
             For i As Integer = 0 To UBound(wColumns)
                 Dim wText As String = "" & Convert.ToString(wRow.Cells(i).Value)
-                Select Case Mid(wColumns(i) & ":", Len(wNames(i)) + 2, 1)
+                Select Case Split(wColumns(i) & ":", ":")(1)
                     Case "B"
                         wValues(i) = If(wText = "True", "True", "False")
                     Case "T"
