@@ -12,7 +12,7 @@ if [ -n "$missing" ]; then
   DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $missing >/dev/null
 fi
 locale -a 2>/dev/null | grep -qi '^ja_JP.utf8$' || localedef -i ja_JP -f UTF-8 ja_JP.UTF-8
-export LANG=ja_JP.UTF-8 MONO_IOMAP=all ComSpec="$ROOT/stubs/cmd/cmd" FELICA_CARD_FILE="${FELICA_CARD_FILE:-/tmp/felica-card}"
+export PATH="$ROOT/stubs/xdg-open:$PATH" LANG=ja_JP.UTF-8 MONO_IOMAP=all ComSpec="$ROOT/stubs/cmd/cmd" FELICA_CARD_FILE="${FELICA_CARD_FILE:-/tmp/felica-card}"
 unset LC_ALL
 
 # Firebird server

@@ -235,7 +235,11 @@ Public Class F_Parent
     End Sub
 
     Private Sub HelpMenu_Click(sender As Object, e As EventArgs) Handles HelpMenu.Click
-        System.Diagnostics.Process.Start("http://help.example/SafetyManager6/help/help600.pdf")
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            System.Diagnostics.Process.Start("xdg-open", "http://help.example/SafetyManager6/help/help600.pdf")
+        Else
+            System.Diagnostics.Process.Start("http://help.example/SafetyManager6/help/help600.pdf")
+        End If
         Return
     End Sub
 

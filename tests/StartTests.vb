@@ -41,6 +41,19 @@ Public Class StartTests
         Assert.False(G_License)
     End Sub
 
+    <Fact>
+    Public Sub HelpMenuHandsTheHelpAddressToTheOpener()
+        Dim log As String = IO.Path.Combine(IO.Path.GetTempPath(), "xdg-open-test.log")
+        IO.File.Delete(log)
+        Environment.SetEnvironmentVariable("XDG_OPEN_LOG", log)
+        SafetyManager6.My.MyProject.Forms.F_Parent.HelpMenu.PerformClick()
+        For i As Integer = 1 To 50
+            If IO.File.Exists(log) AndAlso IO.File.ReadAllText(log) <> "" Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.Equal("http://help.example/SafetyManager6/help/help600.pdf", IO.File.ReadAllText(log).Trim())
+    End Sub
+
     Private Function Xdotool(ByVal args As String) As String
         Dim p As Process = Process.Start(New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Dim text As String = p.StandardOutput.ReadToEnd()
