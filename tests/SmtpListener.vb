@@ -29,7 +29,7 @@ Public Class SmtpListener
             Dim bytes As New List(Of Byte)
             Dim i As Integer = 0
             While i < q.Length
-                If q(i) = "="c AndAlso i + 2 < q.Length + 0 AndAlso Uri.IsHexDigit(q(i + 1)) Then
+                If q(i) = "="c AndAlso i + 2 < q.Length AndAlso Uri.IsHexDigit(q(i + 1)) Then
                     bytes.Add(Convert.ToByte(q.Substring(i + 1, 2), 16))
                     i += 3
                 Else
