@@ -60,6 +60,10 @@ Module Common
                     cn.Close()
                     Return SetMenuAuth
                 Catch ex As Exception
+                    If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
+                        cn.RollbackTrans()
+                        cn.Close()
+                    End If
                     ' On an error the menus are left restricted and the result stays False.
                     SetMenuAuth(4)
                     WriteTraceLog(wClassName & "." & wMethodName & ex.ToString)
@@ -153,6 +157,10 @@ Module Common
             cn.CommitTrans()
             cn.Close()
         Catch ex As Exception
+            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
+                cn.RollbackTrans()
+                cn.Close()
+            End If
             WriteTraceLog(wClassName & "." & wMethodName & " [TableExsist]エラー" & ex.ToString)
             MsgBox(G_MessageArry(0) & vbCrLf & ex.ToString)
             TableExsist = False
@@ -337,7 +345,7 @@ Module Common
                             Case "MAILADDRESS"
                                 G_MailAddr = rs.Fields("VALUE1").Value.ToString
                             Case "POPBEFORESMTP"
-                                G_PopBeforeSMTP = False
+                                G_PopBeforeSMTP = CType(rs.Fields("VALUE1").Value.ToString, Boolean)
                             Case "AUTH"
                                 G_SMTPauth = CType(rs.Fields("VALUE1").Value.ToString, Boolean)
                             Case "AUTHMD5"
@@ -507,6 +515,7 @@ Module Common
             If IsNothing(G_Capa_FontSize) Then G_Capa_FontSize = 24
             cn.Close()
         Catch ex As Exception
+            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then cn.Close()
             WriteTraceLog(wClassName & "." & wMethodName & "T_Config設定値取得" & ex.ToString)
             MsgBox(G_MessageArry(0) & ex.ToString)
             Exit Sub
@@ -565,8 +574,10 @@ Module Common
             ' An insert for a code that already exists breaks the primary key and lands here. The
             ' commit keeps the rows inserted before it, and later codes are not added in this run.
             WriteTraceLog(wClassName & "." & wMethodName & " [SetTarget]" & i & " " & "既に登録されていますので無視します" & ex.ToString)
-            cn.CommitTrans()
-            cn.Close()
+            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
+                cn.CommitTrans()
+                cn.Close()
+            End If
             Return True
         End Try
     End Function
@@ -615,7 +626,10 @@ Module Common
             cn.Close()
             SetConfig = True
         Catch ex As Exception
-            cn.RollbackTrans()
+            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
+                cn.RollbackTrans()
+                cn.Close()
+            End If
             WriteTraceLog(wClassName & "." & wMethodName & " [SetConfig]エラー" & ex.ToString)
             MsgBox(G_MessageArry(0) & vbCrLf & ex.ToString)
             SetConfig = False
@@ -873,7 +887,10 @@ Module Common
             Return True
         Catch ex As Exception
             'エラー時にトランザクション取り消し
-            cn.RollbackTrans()
+            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
+                cn.RollbackTrans()
+                cn.Close()
+            End If
             WriteTraceLog(wClassName & "." & wMethodName & "GetMemberエラー" & ex.ToString)
             'エラー時にfalse
             Return False
@@ -918,7 +935,10 @@ Module Common
             Return True
         Catch ex As Exception
             'エラー時にトランザクション取り消し
-            cn.RollbackTrans()
+            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
+                cn.RollbackTrans()
+                cn.Close()
+            End If
             WriteTraceLog(wClassName & "." & wMethodName & "GetPlaceエラー" & ex.ToString)
             'エラー時にfalse
             Return False
@@ -987,7 +1007,10 @@ Module Common
             Return True
         Catch ex As Exception
             'エラー時にトランザクション取り消し
-            cn.RollbackTrans()
+            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
+                cn.RollbackTrans()
+                cn.Close()
+            End If
             WriteTraceLog(wClassName & "." & wMethodName & "GetTargetエラー" & ex.ToString)
             'エラー時にfalse
             Return False
@@ -1040,7 +1063,10 @@ Module Common
             Return True
         Catch ex As Exception
             'エラー時にトランザクション取り消し
-            cn.RollbackTrans()
+            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
+                cn.RollbackTrans()
+                cn.Close()
+            End If
             WriteTraceLog(wClassName & "." & wMethodName & "GetGroupエラー" & ex.ToString)
             'エラー時にfalse
             Return False
@@ -1092,7 +1118,10 @@ Module Common
             Return True
         Catch ex As Exception
             'エラー時にトランザクション取り消し
-            cn.RollbackTrans()
+            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
+                cn.RollbackTrans()
+                cn.Close()
+            End If
             WriteTraceLog(wClassName & "." & wMethodName & "GetGenエラー" & ex.ToString)
             'エラー時にfalse
             Return False
@@ -1155,7 +1184,10 @@ Module Common
             Return True
         Catch ex As Exception
             'エラー時にトランザクション取り消し
-            cn.RollbackTrans()
+            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
+                cn.RollbackTrans()
+                cn.Close()
+            End If
             WriteTraceLog(wClassName & "." & wMethodName & "GetAffiliationエラー" & ex.ToString)
             'エラー時にfalse
             Return False
@@ -1599,7 +1631,10 @@ Module Common
             cn.Close()
             Return True
         Catch ex As Exception
-            cn.RollbackTrans()
+            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
+                cn.RollbackTrans()
+                cn.Close()
+            End If
             WriteTraceLog(wClassName & "." & wMethodName & " [SetMailLog]エラー" & ex.ToString)
             Return False
         End Try
@@ -1636,6 +1671,7 @@ Module Common
         '　引数：なし
         '　戻値：エラー：“エラーメッセージ”/なし
         '******************************************************************
+        FeliCa_Close = ""
         Try
             ' RWｸﾛｰｽﾞ
             Dim intReturnCode As Integer = Felica1.CloseReaderWriter() 'ドライバを閉じる
@@ -1661,7 +1697,7 @@ Module Common
         Catch ex As Exception
 
         End Try
-        Return ""
+        Return FeliCa_Close
     End Function
     '******************************************************************
     Public Function PrintVector(ByRef strTitle As String, ByRef bytVector() As Byte, Optional ByRef lngVectorLength As Integer = Nothing) As String
@@ -1701,6 +1737,8 @@ Module Common
             ' ｼｽﾃﾑｺｰﾄﾞ()を取得
             byttmpSystemCode(0) = &HFF
             byttmpSystemCode(1) = &HFF
+            ' 前回のﾎﾟｰﾘﾝｸﾞでﾋﾟﾝ止めしたﾊﾝﾄﾞﾙを解放する
+            Felica2.FreeHandle()
             ' ﾋﾟﾝ止めしないとGCの影響を受ける
             Felica2.gchSystemCode = System.Runtime.InteropServices.GCHandle.Alloc(byttmpSystemCode, System.Runtime.InteropServices.GCHandleType.Pinned)
             ' 配列の先頭のメモリ番地を設定
@@ -1954,15 +1992,21 @@ Module Common
         Dim wMethodName As String = st.GetFrame(0).GetMethod.Name
         ' Runs gsec through the command shell, so gsec must be on PATH. Returns gsec's standard
         ' output. Error output is not redirected, so a failure shows only as missing text.
+        ' The passwords stay off the command line: the administrator goes in gsec's environment
+        ' (ISC_USER, ISC_PASSWORD) and the add command through its standard input.
         Create_User = ""
         Dim p As New System.Diagnostics.Process()
         p.StartInfo.FileName = System.Environment.GetEnvironmentVariable("ComSpec")
         p.StartInfo.UseShellExecute = False 'シェル機能を使用しない
         p.StartInfo.RedirectStandardOutput = True ' 標準出力をリダイレクト
-        p.StartInfo.RedirectStandardInput = False ' 標準入力はリダイレクトしない
+        p.StartInfo.RedirectStandardInput = True ' 命令は標準入力から渡す
         p.StartInfo.CreateNoWindow = True ' コンソール枠の非表示
-        p.StartInfo.Arguments = "/c " & "gsec -user sysdba -pass masterkey -add briladex -pw DB_PASSWORD"
+        p.StartInfo.EnvironmentVariables("ISC_USER") = "sysdba"
+        p.StartInfo.EnvironmentVariables("ISC_PASSWORD") = "masterkey"
+        p.StartInfo.Arguments = "/c " & "gsec"
         p.Start()
+        p.StandardInput.WriteLine("add briladex -pw DB_PASSWORD")
+        p.StandardInput.Close()
         ' Reading all output before WaitForExit avoids a deadlock when the child fills the
         ' redirected pipe.
         Dim result As String = p.StandardOutput.ReadToEnd()
@@ -2002,12 +2046,15 @@ Module Common
                 p.StartInfo.FileName = System.Environment.GetEnvironmentVariable("ComSpec")
                 p.StartInfo.UseShellExecute = False 'シェル機能を使用しない
                 p.StartInfo.RedirectStandardOutput = True ' 標準出力をリダイレクト
-                p.StartInfo.RedirectStandardInput = False ' 標準入力はリダイレクトしない
+                p.StartInfo.RedirectStandardInput = True ' 命令は標準入力から渡す
                 p.StartInfo.CreateNoWindow = True ' コンソール枠の非表示
-                ' The CREATE DATABASE statement is piped into isql. SJIS_0208 as the default
+                ' The CREATE DATABASE statement goes to isql's standard input, so neither the
+                ' password nor the path is on the command line. SJIS_0208 as the default
                 ' character set lets columns hold Japanese text.
-                p.StartInfo.Arguments = "/c " & "echo create database " & "'" & GetExeAppPath() & "\database\BRILADEX.fdb' " & "user 'briladex' password 'DB_PASSWORD' " & " DEFAULT CHARACTER SET SJIS_0208; | isql -e -m "
+                p.StartInfo.Arguments = "/c " & "isql -e -m "
                 p.Start()
+                p.StandardInput.WriteLine("create database " & "'" & GetExeAppPath() & "\database\BRILADEX.fdb' " & "user 'briladex' password 'DB_PASSWORD' " & " DEFAULT CHARACTER SET SJIS_0208;")
+                p.StandardInput.Close()
                 Dim result As String = p.StandardOutput.ReadToEnd()
                 Console.Write(result & vbCrLf)
                 WriteTraceLog(wClassName & "." & wMethodName & " " & result)
@@ -2152,7 +2199,10 @@ Module Common
             cn.Close()
             Return True
         Catch ex As Exception
-            cn.RollbackTrans()
+            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
+                cn.RollbackTrans()
+                cn.Close()
+            End If
             WriteTraceLog(wClassName & "." & wMethodName & " [CreateCalendar]エラー" & ex.ToString)
             Return False
         End Try
@@ -2204,7 +2254,10 @@ Module Common
             cn.CommitTrans()
             cn.Close()
         Catch ex As Exception
-            cn.RollbackTrans()
+            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
+                cn.RollbackTrans()
+                cn.Close()
+            End If
             WriteTraceLog(wClassName & "." & wMethodName & " [GetTodayNonEnt]エラー" & ex.ToString)
         End Try
     End Function
@@ -2280,7 +2333,10 @@ Module Common
             cn.CommitTrans()
             cn.Close()
         Catch ex As Exception
-            cn.RollbackTrans()
+            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
+                cn.RollbackTrans()
+                cn.Close()
+            End If
             WriteTraceLog(wClassName & "." & wMethodName & " [GetRuikeiTime]エラー" & ex.ToString)
         End Try
     End Function

@@ -193,7 +193,10 @@ Public Class F_Config
             cn.CommitTrans()
             cn.Close()
         Catch ex As Exception
-            cn.RollbackTrans()
+            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
+                cn.RollbackTrans()
+                cn.Close()
+            End If
             WriteTraceLog(wClassName & "." & wMethodName & " 設定保存エラー" & ex.ToString)
             MsgBox(G_MessageArry(0) & vbCrLf & ex.Message)
             Return False

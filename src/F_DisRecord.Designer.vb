@@ -75,7 +75,7 @@ Partial Class F_DisRecord
         'Button_Regist
         '
         Me.Button_Regist.BackColor = System.Drawing.Color.SkyBlue
-        Me.Button_Regist.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Button_Regist.DialogResult = System.Windows.Forms.DialogResult.None
         Me.Button_Regist.Font = New System.Drawing.Font("Meiryo UI", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Button_Regist.Location = New System.Drawing.Point(118, 156)
         Me.Button_Regist.Name = "Button_Regist"

@@ -28,6 +28,14 @@ Public Class F_LimitTime
 
     End Sub
 
+    Private Sub F_LimitTime_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        ' A user's close (such as Alt+F4) is refused too until the configured password is typed.
+        Dim wPassword As String = If(G_Linit_Mode = 1, G_MessageArry(33), G_MessageArry(34))
+        If e.CloseReason = CloseReason.UserClosing And wPassword <> "" And TextBox2.Text <> wPassword Then
+            e.Cancel = True
+        End If
+    End Sub
+
     Private Sub Button_Ragist_Click(sender As Object, e As EventArgs) Handles Button_Ragist.Click
 
         If G_Linit_Mode = 1 Then

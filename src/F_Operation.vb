@@ -120,7 +120,10 @@ Public Class F_Operation
             cn.Close()
             ShowCount()
         Catch ex As Exception
-            cn.RollbackTrans()
+            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
+                cn.RollbackTrans()
+                cn.Close()
+            End If
             WriteTraceLog(wClassName & "." & wMethodName & " 入退室登録エラー" & ex.ToString)
             MsgBox(G_MessageArry(0) & vbCrLf & ex.Message)
         Finally

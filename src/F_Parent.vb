@@ -130,7 +130,7 @@ Public Class F_Parent
                 Exit Sub
             End If
 
-            ' G_TitleArry needs at least six entries. A shorter array throws into the empty Catch.
+            ' G_TitleArry needs at least six entries. A shorter array throws into the Catch below.
             Text = G_SystemArry(0)
             ExitMenu.Text = G_TitleArry(0)
             OperationMenu.Text = G_TitleArry(1)
@@ -163,11 +163,11 @@ Public Class F_Parent
                 If G_LoginPass_Mode Then
                     ' ログインパスコード
                     Call SetMenuAuth(ManagerLevel.e_MANAGER, "MANAGER")
-                    WriteTraceLog(sClass & "." & sFunc & " [F_Login_SKIP]ログイン " & G_CmdLogin, Nothing)
+                    WriteTraceLog(sClass & "." & sFunc & " [F_Login_SKIP]ログイン", Nothing)
                     If False = SetMenuAuth(ManagerLevel.e_privilege, G_CmdLogin) Then
 
                         G_License = False
-                        WriteTraceLog(sClass & "." & sFunc & " [F_Login_SKIP]入力されたパスワードは登録されていません " & G_CmdLogin, Nothing)
+                        WriteTraceLog(sClass & "." & sFunc & " [F_Login_SKIP]入力されたパスワードは登録されていません", Nothing)
                         ' G_Menu_Setting needs at least two comma-separated fields. The second
                         ' field set to "1" opens the operation screen even when the passcode
                         ' fails.
@@ -206,7 +206,8 @@ Public Class F_Parent
 
             End If
         Catch ex As Exception
-
+            WriteTraceLog(sClass & "." & sFunc & " 起動エラー" & ex.ToString(), Nothing)
+            MsgBox(G_MessageArry(0) & vbCrLf & ex.Message)
         End Try
     End Sub
 
@@ -271,7 +272,7 @@ Public Class F_Parent
 
         Dim tmp_now As DateTime = Now
         Dim sql1 As String
-        Dim adoCN As Connection
+        Dim adoCN As Connection = Nothing
         Dim adoRS As Recordset
         Dim ret As Boolean
         Try
@@ -286,8 +287,8 @@ Public Class F_Parent
             Debug.Print("未入室メール対象in")
             For i = 0 To UBound(wTodayNonEnt) - 1
                 ' Times are compared as zero-padded "HHmm" strings, so the text order matches
-                ' clock order, e.g. "0930" <= "1005". Send_Flg is set only after a successful
-                ' send, so a failed group is tried again on the next tick.
+                ' clock order, e.g. "0930" <= "1005". Send_Flg is set once a mail of the group
+                ' has gone out, so a group whose mails all failed is tried again on the next tick.
                 If wTodayNonEnt(i).hhmm <= Now.ToString("HHmm") And wTodayNonEnt(i).Send_Flg = False Then
                     Debug.Print("未入室メール対象" & wTodayNonEnt(i).Generation_Code & " " & wTodayNonEnt(i).Group_Id & " " & wTodayNonEnt(i).hhmm & " " & Now.ToString("HH:mm"))
                     ret = MonEntMailSend(wTodayNonEnt(i).Generation_Code, wTodayNonEnt(i).Group_Id)
@@ -311,6 +312,8 @@ Public Class F_Parent
             ' One exception abandons the remaining entries for this tick. Entries not yet flagged
             ' are picked up on the next tick.
             WriteTraceLog(sClass & "." & sFunc & " [t_calendar]更新エラー" & ex.ToString(), Nothing)
+        Finally
+            If adoCN IsNot Nothing AndAlso adoCN.State = ObjectStateEnum.adStateOpen Then adoCN.Close()
         End Try
     End Sub
 
@@ -325,6 +328,7 @@ Public Class F_Parent
         Dim StructMember(1) As Struct_Member
         Dim r, c As Integer
         Dim ret As Boolean
+        Dim wSent As Boolean = False
         Dim idx As Integer
 
         ' Taken once so that every mail in this batch carries the same date and time.
@@ -369,7 +373,7 @@ Public Class F_Parent
             tmp_sql = tmp_sql & "LEFT JOIN T_TARGET "
             tmp_sql = tmp_sql & "ON T_RECORD.TARGET_CODE = T_TARGET.TARGET_CODE "
             tmp_sql = tmp_sql & "WHERE "
-            tmp_sql = tmp_sql & "( T_RECORD.ENTERS_DATE IS NULL OR T_RECORD.EXIT_DATE < CURRENT_TIMESTAMP) and "
+            tmp_sql = tmp_sql & "NOT EXISTS (SELECT 1 FROM T_RECORD R WHERE R.GENERATION_CODE = T_MEMBER.GENERATION_CODE AND R.PERSONAL_ID = T_MEMBER.PERSONAL_ID AND R.ENTERS_DATE IS NOT NULL AND (R.EXIT_DATE IS NULL OR R.EXIT_DATE >= CURRENT_TIMESTAMP)) and "
             tmp_sql = tmp_sql & "T_MEMBER.GENERATION_CODE = '" & Replace(Convert.ToString(Generation_Code), "'", "''") & "' and "
             tmp_sql = tmp_sql & "t_affiliation.Group_ID = '" & Replace(Convert.ToString(Group_Id), "'", "''") & "' "
             tmp_sql = tmp_sql & " GROUP BY "
@@ -397,19 +401,21 @@ Public Class F_Parent
                 idx = SearchMember(adoRS.Fields("GENERATION").Value.ToString(), adoRS.Fields("PERSONAL_ID").Value.ToString())
                 StructMember(0) = G_MemberArray(idx - 1)
                 ret = Mail_Send(StructMember, "", "", "", From_DateTime.ToString("yyyy/MM/dd"), From_DateTime.ToString("HH:mm:ss"), 0, 0, "", "2")
-                ' The first failed mail stops the loop and returns False. The caller then leaves
-                ' Send_Flg unset, so on the next tick the whole group is mailed again, including
-                ' members already notified.
-                If ret = False Then
-                    Return False
+                ' A failed mail does not stop the loop. Once one mail has gone out the result is
+                ' True, so the caller flags the group and nobody is mailed twice; only when every
+                ' mail failed is the group tried again on the next tick.
+                If ret = True Then
+                    wSent = True
                 End If
                 adoRS.MoveNext()
             Next
-            Return True
+            Return wSent Or adoRS.RecordCount = 0
         Catch ex As Exception
             MonEntMailSend = False
             MsgBox(G_MessageArry(22))
             WriteTraceLog(sClass & "." & sFunc & " 自動未入室者メール通知エラー " & ex.ToString(), Nothing)
+        Finally
+            If adoCN.State = ObjectStateEnum.adStateOpen Then adoCN.Close()
         End Try
 
     End Function

@@ -29,12 +29,23 @@ Public Class FeliCaTests
     Public Sub CardRegistersEntryAndAfterRemovalExit()
         Assert.Equal("", f.Label_FeliCa.Text)
         Poll("0123456789ABCDEF")
+        Dim firstBuffer As WeakReference = PinnedIdmBuffer()
         Poll("0123456789ABCDEF")
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
+        GC.Collect()
+        Assert.False(firstBuffer.IsAlive)
         Assert.Equal(1, Count("select count(*) from T_RECORD where Personal_ID = '0123456789ABCDEF' and Exit_Date is null"))
         Poll("")
         Poll("0123456789ABCDEF")
         Assert.Equal(1, Count("select count(*) from T_RECORD where Personal_ID = '0123456789ABCDEF' and Exit_Date is not null"))
     End Sub
+
+    ' the IDm buffer that the last poll pinned, not kept alive by this reference
+    <Runtime.CompilerServices.MethodImpl(Runtime.CompilerServices.MethodImplOptions.NoInlining)>
+    Private Function PinnedIdmBuffer() As WeakReference
+        Return New WeakReference(Felica2.gchCardIdm.Target)
+    End Function
 
     <Fact>
     Public Sub UnknownCardIsRefused()

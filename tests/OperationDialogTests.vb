@@ -41,12 +41,18 @@ Public Class OperationDialogTests
         f.Regist("M001")
         Exec("update T_RECORD set Enters_Date = dateadd(-30 minute to Enters_Date)")
         Dim mode As Integer = 0
+        Dim closedWithoutPassword As Boolean = True
+        G_MessageArry(34) = "pw"
         WhenShown(Of F_LimitTime)(Sub(d)
                                       mode = G_Linit_Mode
+                                      d.Close()
+                                      closedWithoutPassword = d.IsDisposed OrElse Not d.Visible
+                                      d.TextBox2.Text = "pw"
                                       d.Button_Ragist.PerformClick()
                                   End Sub)
         f.Regist("M001")
         Assert.Equal(2, mode)
+        Assert.False(closedWithoutPassword)
         Assert.Equal("600", Scalar("cast(ruiseki_time as integer) as v from T_MEMBER where Personal_ID = 'M001'"))
         Assert.Equal("20", Scalar("cast(chouka_time as integer) as v from T_MEMBER where Personal_ID = 'M001'"))
         WhenShown(Of F_LimitTime)(Sub(d)
@@ -74,6 +80,18 @@ Public Class OperationDialogTests
         Assert.Equal("佐藤 花子 さん 退室", f.Label_Result.Text)
         Assert.Equal(0, Visits("Exit_Date is null"))
         Assert.Equal(1, Count("select count(*) from T_DISRECORD"))
+        Settings("OPERATION", "DIS_ENTERS_MODE_BUTTON", "False")
+        f.Regist("M002")
+        WhenShown(Of F_DisRecord)(Sub(d)
+                                      d.TextBox_Code.Text = "003"
+                                      d.Button_Regist.PerformClick()
+                                      WhenShown(Of F_DisRecord)(Sub(stillOpen)
+                                                                    stillOpen.TextBox_Code.Text = "002"
+                                                                    stillOpen.Button_Regist.PerformClick()
+                                                                End Sub)
+                                  End Sub)
+        f.Regist("M002")
+        Assert.Equal(1, Count("select count(*) from T_DISRECORD where Personal_ID = 'M002'"))
     End Sub
 
     <Fact>
@@ -87,6 +105,23 @@ Public Class OperationDialogTests
         f.Regist("M001")
         Assert.Equal("山田 太郎:安全講習を受けてください", shown)
         Assert.Equal(1, Count("select count(*) from T_MESSAGE where Read_Date is not null"))
+    End Sub
+
+    <Fact>
+    Public Sub UnreachableDatabaseIsLoggedAndAnswered()
+        G_PersonalMessageFontSize = 12
+        Dim message As New F_Message
+        message.Show()
+        Dim cst As String = G_cst
+        UseDatabase(IO.Path.Combine(Root, "none", "BRILADEX.fdb"))
+        Try
+            message.Button_Ragist.PerformClick()
+            Assert.True(message.Visible)
+            Assert.False(GetMember())
+        Finally
+            G_cst = cst
+            message.Close()
+        End Try
     End Sub
 
     <Fact>

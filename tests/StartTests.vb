@@ -54,6 +54,58 @@ Public Class StartTests
         Assert.Equal("http://help.example/SafetyManager6/help/help600.pdf", IO.File.ReadAllText(log).Trim())
     End Sub
 
+    <Fact>
+    Public Sub PasscodeStartAndUserCreationKeepPasswordsOutOfLogAndCommandLine()
+        Dim passcode As String = "P" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim offset As Long = LogLength()
+        StartProgram(NewDatabase("passcode"), args:="/" & passcode, ready:=Function() LogSince(offset).Contains("[F_Login_SKIP]入力されたパスワードは登録されていません"))
+        Assert.Contains("[F_Login_SKIP]ログイン", LogSince(offset))
+        Assert.DoesNotContain(passcode, LogSince(offset))
+        Dim dir As String = IO.Path.Combine(Root, "cmd-" & Guid.NewGuid().ToString("N").Substring(0, 8))
+        IO.Directory.CreateDirectory(dir)
+        IO.File.WriteAllText(dir & "/cmd", "#!/bin/sh" & vbLf & "echo ""$@ $ISC_USER $ISC_PASSWORD"" > " & dir & "/args; cat > " & dir & "/input" & vbLf)
+        Process.Start("chmod", "+x " & dir & "/cmd").WaitForExit()
+        Dim comSpec As String = Environment.GetEnvironmentVariable("ComSpec")
+        Environment.SetEnvironmentVariable("ComSpec", dir & "/cmd")
+        Try
+            Create_User()
+        Finally
+            Environment.SetEnvironmentVariable("ComSpec", comSpec)
+        End Try
+        Assert.Equal("/c gsec sysdba masterkey", IO.File.ReadAllText(dir & "/args").Trim())
+        Assert.Equal("add briladex -pw DB_PASSWORD", IO.File.ReadAllText(dir & "/input").Trim())
+    End Sub
+
+    <Fact>
+    Public Sub StartStepThatFailsIsLoggedAndShown()
+        Dim db As String = NewDatabase("broken")
+        UseDatabase(db)
+        Exec("create table T_CONFIG (KEY1 varchar(10))")
+        Dim offset As Long = LogLength()
+        Dim shown As Boolean = False
+        StartProgram(db, Sub()
+                             Xdotool("search --onlyvisible --name ^OK$ mousemove --window %1 10 10 click 1")
+                             For i As Integer = 1 To 50
+                                 shown = LogSince(offset).Contains("F_Parent_Load 起動エラー") AndAlso Xdotool("search --onlyvisible --name ^OK$") <> ""
+                                 If shown Then Exit For
+                                 Threading.Thread.Sleep(100)
+                             Next
+                         End Sub, ready:=Function() LogSince(offset).Contains("[SetConfig]エラー"))
+        Assert.True(shown)
+    End Sub
+
+    ' the trace log of the program started by StartProgram (its folder is the test's own)
+    Private ReadOnly TraceLogFile As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Log", "TraceLog_" & Now.ToString("yyyyMMdd") & ".log")
+
+    Private Function LogLength() As Long
+        Return If(IO.File.Exists(TraceLogFile), New IO.FileInfo(TraceLogFile).Length, 0)
+    End Function
+
+    Private Function LogSince(ByVal offset As Long) As String
+        Dim bytes() As Byte = IO.File.ReadAllBytes(TraceLogFile)
+        Return Text.Encoding.UTF8.GetString(bytes, CInt(offset), bytes.Length - CInt(offset))
+    End Function
+
     Private Function Xdotool(ByVal args As String) As String
         Dim p As Process = Process.Start(New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Dim text As String = p.StandardOutput.ReadToEnd()

@@ -19,10 +19,11 @@ Public Module TestDb
         Return db
     End Function
 
-    ''' <summary>Starts the program on db, waits until its start has stored FIRSTDATE, runs whileRunning, and ends it.</summary>
-    Public Function StartProgram(ByVal db As String, Optional ByVal whileRunning As Action = Nothing) As String
+    ''' <summary>Starts the program on db (and args), waits until ready (by default: its start has stored FIRSTDATE), runs whileRunning, and ends it.</summary>
+    Public Function StartProgram(ByVal db As String, Optional ByVal whileRunning As Action = Nothing, Optional ByVal args As String = "", Optional ByVal ready As Func(Of Boolean) = Nothing) As String
+        If ready Is Nothing Then ready = Function() Count("select count(*) from t_config where key1 = 'LICENSE' and key2 = 'FIRSTDATE'") > 0
         Dim exe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SafetyManager6.exe")
-        Dim p As Process = Process.Start(New ProcessStartInfo("mono", exe & " localhost:" & db) With {
+        Dim p As Process = Process.Start(New ProcessStartInfo("mono", exe & " localhost:" & db & " " & args) With {
             .UseShellExecute = False, .RedirectStandardOutput = True, .WorkingDirectory = Path.GetDirectoryName(exe)})
         Dim output As New System.Text.StringBuilder
         AddHandler p.OutputDataReceived, Sub(s, e)
@@ -37,7 +38,7 @@ Public Module TestDb
             Do While sw.Elapsed.TotalSeconds < 90
                 Threading.Thread.Sleep(500)
                 Try
-                    If Count("select count(*) from t_config where key1 = 'LICENSE' and key2 = 'FIRSTDATE'") > 0 Then
+                    If ready() Then
                         Threading.Thread.Sleep(1500)
                         If whileRunning IsNot Nothing Then whileRunning()
                         Exit Do

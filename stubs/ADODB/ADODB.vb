@@ -14,6 +14,11 @@ Namespace ADODB
         adAsyncConnect = 16
     End Enum
 
+    Public Enum ObjectStateEnum
+        adStateClosed = 0
+        adStateOpen = 1
+    End Enum
+
     Public Class Connection
         Private cn As FbConnection
         Friend tr As FbTransaction
@@ -47,12 +52,21 @@ Namespace ADODB
             tr = cn.BeginTransaction()
         End Sub
 
+        Public ReadOnly Property State As Integer
+            Get
+                Return If(cn IsNot Nothing AndAlso cn.State = System.Data.ConnectionState.Open, ObjectStateEnum.adStateOpen, ObjectStateEnum.adStateClosed)
+            End Get
+        End Property
+
+        ' As ADO does, a closed connection refuses to end a transaction.
         Public Sub CommitTrans()
+            If State = ObjectStateEnum.adStateClosed Then Throw New InvalidOperationException("Operation is not allowed when the object is closed.")
             If tr IsNot Nothing Then tr.Commit()
             tr = Nothing
         End Sub
 
         Public Sub RollbackTrans()
+            If State = ObjectStateEnum.adStateClosed Then Throw New InvalidOperationException("Operation is not allowed when the object is closed.")
             If tr IsNot Nothing Then tr.Rollback()
             tr = Nothing
         End Sub
