@@ -60,10 +60,7 @@ Module Common
                     cn.Close()
                     Return SetMenuAuth
                 Catch ex As Exception
-                    If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
-                        cn.RollbackTrans()
-                        cn.Close()
-                    End If
+                    RollbackAndClose(cn)
                     ' On an error the menus are left restricted and the result stays False.
                     SetMenuAuth(4)
                     WriteTraceLog(wClassName & "." & wMethodName & ex.ToString)
@@ -157,10 +154,7 @@ Module Common
             cn.CommitTrans()
             cn.Close()
         Catch ex As Exception
-            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
-                cn.RollbackTrans()
-                cn.Close()
-            End If
+            RollbackAndClose(cn)
             WriteTraceLog(wClassName & "." & wMethodName & " [TableExsist]エラー" & ex.ToString)
             MsgBox(G_MessageArry(0) & vbCrLf & ex.ToString)
             TableExsist = False
@@ -626,10 +620,7 @@ Module Common
             cn.Close()
             SetConfig = True
         Catch ex As Exception
-            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
-                cn.RollbackTrans()
-                cn.Close()
-            End If
+            RollbackAndClose(cn)
             WriteTraceLog(wClassName & "." & wMethodName & " [SetConfig]エラー" & ex.ToString)
             MsgBox(G_MessageArry(0) & vbCrLf & ex.ToString)
             SetConfig = False
@@ -887,10 +878,7 @@ Module Common
             Return True
         Catch ex As Exception
             'エラー時にトランザクション取り消し
-            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
-                cn.RollbackTrans()
-                cn.Close()
-            End If
+            RollbackAndClose(cn)
             WriteTraceLog(wClassName & "." & wMethodName & "GetMemberエラー" & ex.ToString)
             'エラー時にfalse
             Return False
@@ -935,10 +923,7 @@ Module Common
             Return True
         Catch ex As Exception
             'エラー時にトランザクション取り消し
-            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
-                cn.RollbackTrans()
-                cn.Close()
-            End If
+            RollbackAndClose(cn)
             WriteTraceLog(wClassName & "." & wMethodName & "GetPlaceエラー" & ex.ToString)
             'エラー時にfalse
             Return False
@@ -1007,10 +992,7 @@ Module Common
             Return True
         Catch ex As Exception
             'エラー時にトランザクション取り消し
-            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
-                cn.RollbackTrans()
-                cn.Close()
-            End If
+            RollbackAndClose(cn)
             WriteTraceLog(wClassName & "." & wMethodName & "GetTargetエラー" & ex.ToString)
             'エラー時にfalse
             Return False
@@ -1063,10 +1045,7 @@ Module Common
             Return True
         Catch ex As Exception
             'エラー時にトランザクション取り消し
-            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
-                cn.RollbackTrans()
-                cn.Close()
-            End If
+            RollbackAndClose(cn)
             WriteTraceLog(wClassName & "." & wMethodName & "GetGroupエラー" & ex.ToString)
             'エラー時にfalse
             Return False
@@ -1118,10 +1097,7 @@ Module Common
             Return True
         Catch ex As Exception
             'エラー時にトランザクション取り消し
-            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
-                cn.RollbackTrans()
-                cn.Close()
-            End If
+            RollbackAndClose(cn)
             WriteTraceLog(wClassName & "." & wMethodName & "GetGenエラー" & ex.ToString)
             'エラー時にfalse
             Return False
@@ -1184,10 +1160,7 @@ Module Common
             Return True
         Catch ex As Exception
             'エラー時にトランザクション取り消し
-            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
-                cn.RollbackTrans()
-                cn.Close()
-            End If
+            RollbackAndClose(cn)
             WriteTraceLog(wClassName & "." & wMethodName & "GetAffiliationエラー" & ex.ToString)
             'エラー時にfalse
             Return False
@@ -1631,10 +1604,7 @@ Module Common
             cn.Close()
             Return True
         Catch ex As Exception
-            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
-                cn.RollbackTrans()
-                cn.Close()
-            End If
+            RollbackAndClose(cn)
             WriteTraceLog(wClassName & "." & wMethodName & " [SetMailLog]エラー" & ex.ToString)
             Return False
         End Try
@@ -2199,10 +2169,7 @@ Module Common
             cn.Close()
             Return True
         Catch ex As Exception
-            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
-                cn.RollbackTrans()
-                cn.Close()
-            End If
+            RollbackAndClose(cn)
             WriteTraceLog(wClassName & "." & wMethodName & " [CreateCalendar]エラー" & ex.ToString)
             Return False
         End Try
@@ -2254,10 +2221,7 @@ Module Common
             cn.CommitTrans()
             cn.Close()
         Catch ex As Exception
-            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
-                cn.RollbackTrans()
-                cn.Close()
-            End If
+            RollbackAndClose(cn)
             WriteTraceLog(wClassName & "." & wMethodName & " [GetTodayNonEnt]エラー" & ex.ToString)
         End Try
     End Function
@@ -2333,10 +2297,7 @@ Module Common
             cn.CommitTrans()
             cn.Close()
         Catch ex As Exception
-            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
-                cn.RollbackTrans()
-                cn.Close()
-            End If
+            RollbackAndClose(cn)
             WriteTraceLog(wClassName & "." & wMethodName & " [GetRuikeiTime]エラー" & ex.ToString)
         End Try
     End Function
@@ -2348,6 +2309,16 @@ Module Common
         If Not (IsNumeric(StrX(0)) And IsNumeric(StrX(1)) And IsNumeric(StrX(2))) Then Return Color.White
         Return Color.FromArgb(Integer.Parse(StrX(0)), Integer.Parse(StrX(1)), Integer.Parse(StrX(2)))
     End Function
+    '******************************************************************
+    Sub RollbackAndClose(ByVal cn As ADODB.Connection)
+        '　機能：エラー時、開いている接続ならトランザクションを取り消して閉じる
+        '　引数：接続
+        '******************************************************************
+        If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
+            cn.RollbackTrans()
+            cn.Close()
+        End If
+    End Sub
     '******************************************************************
     Function ExecuteCommand(ByVal cn As ADODB.Connection, ByVal wSQL As String, ByVal ParamArray wValues() As Object) As ADODB.Recordset
         '　機能：パラメータ付きSQLの実行（値は ? の順に渡す）

@@ -193,10 +193,7 @@ Public Class F_Config
             cn.CommitTrans()
             cn.Close()
         Catch ex As Exception
-            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
-                cn.RollbackTrans()
-                cn.Close()
-            End If
+            RollbackAndClose(cn)
             WriteTraceLog(wClassName & "." & wMethodName & " 設定保存エラー" & ex.ToString)
             MsgBox(G_MessageArry(0) & vbCrLf & ex.Message)
             Return False

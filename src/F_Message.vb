@@ -32,10 +32,7 @@ Public Class F_Message
             CN.Close()
         Catch ex As Exception
             ' ロールバック
-            If CN.State = ObjectStateEnum.adStateOpen Then
-                CN.RollbackTrans()
-                CN.Close()
-            End If
+            RollbackAndClose(CN)
             ' On failure the update is rolled back and logged. The form stays open, so the message
             ' is not marked read.
             Call TraceLog.WriteTraceLog(SCls & "." & SMdl & " " & "個人宛メッセージ更新エラー" & "" & ex.ToString(), Nothing)

@@ -120,10 +120,7 @@ Public Class F_Operation
             cn.Close()
             ShowCount()
         Catch ex As Exception
-            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then
-                cn.RollbackTrans()
-                cn.Close()
-            End If
+            RollbackAndClose(cn)
             WriteTraceLog(wClassName & "." & wMethodName & " 入退室登録エラー" & ex.ToString)
             MsgBox(G_MessageArry(0) & vbCrLf & ex.Message)
         Finally
