@@ -1338,7 +1338,7 @@ Module Common
         ' Sends one message to every member in wIDArray whose Mail_Trans_Division is true and who
         ' has an address. Recipients go out in BCC batches. The result is False on any failure,
         ' and batches already sent stay sent.
-        Dim oMail As New Class1
+        Dim oMail As New MailSender
         Dim RetVal As Boolean
         Dim i As Integer
         RetVal = True

@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-''' <summary>Mail_Send through Class1, and F_Parent's not-entered mail.</summary>
+''' <summary>Mail_Send through MailSender, and F_Parent's not-entered mail.</summary>
 Public Class MailTests
     Implements IDisposable
 

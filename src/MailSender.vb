@@ -5,7 +5,7 @@ Imports System.Net.Sockets
 ''' <summary>
 ''' メール送信 (SMTP) と POP before SMTP
 ''' </summary>
-Public Class Class1
+Public Class MailSender
 
     '******************************************************************
     Function SmtpSend(ByVal Server As String, ByVal Port As String, ByVal User As String, ByVal Password As String, ByVal MailFrom As String, _
