@@ -1618,14 +1618,14 @@ Module Common
         '******************************************************************
         Try
             ' RWｱｸｾｽﾗｲﾌﾞﾗﾘの初期化
-            Dim intReturnCode As Integer = Felica1.InitializeLibrary()
+            Dim intReturnCode As Integer = Felica.InitializeLibrary()
             ' A return code of 0 means failure. The function returns "" on success, otherwise a
             ' message for display.
             If (intReturnCode = 0) Then
                 Return "FeliCaﾗｲﾌﾞﾗﾘの初期化に失敗しました(1)。"
             End If
             ' RWｵｰﾌﾟﾝ
-            intReturnCode = Felica1.OpenReaderWriterAuto() 'Usbポートを自動的に探す
+            intReturnCode = Felica.OpenReaderWriterAuto() 'Usbポートを自動的に探す
             If (intReturnCode = 0) Then
                 Return "FeliCaﾘｰﾀﾞｰのｵｰﾌﾟﾝに失敗しました。"
             End If
@@ -1644,7 +1644,7 @@ Module Common
         FeliCa_Close = ""
         Try
             ' RWｸﾛｰｽﾞ
-            Dim intReturnCode As Integer = Felica1.CloseReaderWriter() 'ドライバを閉じる
+            Dim intReturnCode As Integer = Felica.CloseReaderWriter() 'ドライバを閉じる
             ' The reader is closed before the library is disposed. A zero code returns at once and
             ' skips the rest, including FreeHandle.
             If (intReturnCode = 0) Then
@@ -1652,7 +1652,7 @@ Module Common
                 Return "FeliCaﾘｰﾀﾞｰのｸﾛｰｽﾞに失敗しました。"
             End If
             ' RWｱｸｾｽﾗｲﾌﾞﾗﾘの終了
-            intReturnCode = Felica1.DisposeLibrary()
+            intReturnCode = Felica.DisposeLibrary()
             If (intReturnCode = 0) Then
                 ' 失敗
                 Return "FeliCaﾗｲﾌﾞﾗﾘの終了に失敗しました。"
@@ -1663,7 +1663,7 @@ Module Common
         End Try
         Try
             ' Errors from freeing the handles are ignored.
-            Felica2.FreeHandle()
+            FelicaHandle.FreeHandle()
         Catch ex As Exception
 
         End Try
@@ -1708,11 +1708,11 @@ Module Common
             byttmpSystemCode(0) = &HFF
             byttmpSystemCode(1) = &HFF
             ' 前回のﾎﾟｰﾘﾝｸﾞでﾋﾟﾝ止めしたﾊﾝﾄﾞﾙを解放する
-            Felica2.FreeHandle()
+            FelicaHandle.FreeHandle()
             ' ﾋﾟﾝ止めしないとGCの影響を受ける
-            Felica2.gchSystemCode = System.Runtime.InteropServices.GCHandle.Alloc(byttmpSystemCode, System.Runtime.InteropServices.GCHandleType.Pinned)
+            FelicaHandle.gchSystemCode = System.Runtime.InteropServices.GCHandle.Alloc(byttmpSystemCode, System.Runtime.InteropServices.GCHandleType.Pinned)
             ' 配列の先頭のメモリ番地を設定
-            PollingInfo.lngSystemCode = Felica2.gchSystemCode.AddrOfPinnedObject()
+            PollingInfo.lngSystemCode = FelicaHandle.gchSystemCode.AddrOfPinnedObject()
             ' 排他制御
             PollingInfo.bytTimeSlot = 0
             ' ｶｰﾄﾞｲﾝﾌｫﾒｰｼｮﾝ
@@ -1724,13 +1724,13 @@ Module Common
             ' addresses, so the buffers must stay pinned until the call returns.
             Dim byttmpIdm(7) As Byte '変換されたIDm(1つのｶｰﾄﾞ)を格納する配列
             Dim byttmpPmm(7) As Byte '変換されたPMm(1つのｶｰﾄﾞ)を格納する配列
-            Felica2.gchCardIdm = System.Runtime.InteropServices.GCHandle.Alloc(byttmpIdm, System.Runtime.InteropServices.GCHandleType.Pinned)
+            FelicaHandle.gchCardIdm = System.Runtime.InteropServices.GCHandle.Alloc(byttmpIdm, System.Runtime.InteropServices.GCHandleType.Pinned)
             ' The addresses are IntPtr, so they stay whole in a 64-bit process.
-            CardInformation.lngCardIdm = Felica2.gchCardIdm.AddrOfPinnedObject()
-            Felica2.gchCardPmm = System.Runtime.InteropServices.GCHandle.Alloc(byttmpPmm, System.Runtime.InteropServices.GCHandleType.Pinned)
-            CardInformation.lngCardPmm = Felica2.gchCardPmm.AddrOfPinnedObject()
+            CardInformation.lngCardIdm = FelicaHandle.gchCardIdm.AddrOfPinnedObject()
+            FelicaHandle.gchCardPmm = System.Runtime.InteropServices.GCHandle.Alloc(byttmpPmm, System.Runtime.InteropServices.GCHandleType.Pinned)
+            CardInformation.lngCardPmm = FelicaHandle.gchCardPmm.AddrOfPinnedObject()
             'ｶｰﾄﾞﾊﾟﾗﾒｰﾀ
-            intReturnCode = Felica1.PollingAndGetCardInformation(PollingInfo, bytCardCount(0), CardInformation)
+            intReturnCode = Felica.PollingAndGetCardInformation(PollingInfo, bytCardCount(0), CardInformation)
             If intReturnCode = 0 Then '失敗
             Else
                 ' byttmpIdm is read after the call. With no length given, PrintVector prints all 8

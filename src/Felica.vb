@@ -6,7 +6,7 @@ Imports System.Runtime.InteropServices
 ''' runtime looks up only the exact EntryPoint name, with no A or W suffix. A renamed native export
 ''' fails at first call with EntryPointNotFoundException.
 ''' </summary>
-Public Class Felica1
+Public Class Felica
 #Region " ライブラリの初期化 "
 
     <DllImport("felica_for_vb.dll", EntryPoint:="initialize_library", ExactSpelling:=True, CharSet:=CharSet.Ansi, SetLastError:=True)> _
@@ -130,7 +130,7 @@ End Class
 ''' These shared GCHandles keep the system code, IDm and PMm buffers referenced across native calls.
 ''' They stay allocated until FreeHandle runs.
 ''' </summary>
-Public Class Felica2
+Public Class FelicaHandle
 
     Public Shared gchSystemCode As GCHandle                                                                         'システムコード
     Public Shared gchCardIdm As GCHandle                                                                            'カードＩＤｍ

@@ -44,7 +44,7 @@ Public Class FeliCaTests
     ' the IDm buffer that the last poll pinned, not kept alive by this reference
     <Runtime.CompilerServices.MethodImpl(Runtime.CompilerServices.MethodImplOptions.NoInlining)>
     Private Function PinnedIdmBuffer() As WeakReference
-        Return New WeakReference(Felica2.gchCardIdm.Target)
+        Return New WeakReference(FelicaHandle.gchCardIdm.Target)
     End Function
 
     <Fact>
