@@ -62,7 +62,7 @@ Public Class F_Login
         ButtonLogoff.Text = Define.G_LabelArry(5)
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles ButtonCancel.Click
+    Private Sub ButtonCancel_Click(sender As Object, e As EventArgs) Handles ButtonCancel.Click
         Me.Close()
     End Sub
 

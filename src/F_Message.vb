@@ -4,10 +4,10 @@ Imports System.Diagnostics
 Public Class F_Message
     Private Sub Button_Ragist_Click(sender As Object, e As EventArgs) Handles Button_Ragist.Click
         '例外処理用
-        Dim SMethod As New StackTrace(False)
+        Dim st As New StackTrace(False)
         ' This handler's class and method name go in front of every trace-log line.
-        Dim SCls As String = SMethod.GetFrame(0).GetMethod().ReflectedType.FullName
-        Dim SMdl As String = SMethod.GetFrame(0).GetMethod().Name
+        Dim wClassName As String = st.GetFrame(0).GetMethod().ReflectedType.FullName
+        Dim wMethodName As String = st.GetFrame(0).GetMethod().Name
 
         'ＤＢ接続
         Dim CN As New ADODB.Connection
@@ -23,7 +23,7 @@ Public Class F_Message
             Sql = Sql + "Generation_Code='" + Replace(G_PersonalMessageGen, "'", "''") + "' and "
             Sql = Sql + "Personal_ID='" + Replace(G_PersonalMessageID, "'", "''") + "' "
             Console.Write(Sql + vbCrLf)
-            TraceLog.WriteTraceLog(SCls & "." & SMdl & " " & Sql, Nothing)
+            TraceLog.WriteTraceLog(wClassName & "." & wMethodName & " " & Sql, Nothing)
             CN.Execute(Sql)
             '更新確定
             CN.CommitTrans()
@@ -35,7 +35,7 @@ Public Class F_Message
             RollbackAndClose(CN)
             ' On failure the update is rolled back and logged. The form stays open, so the message
             ' is not marked read.
-            Call TraceLog.WriteTraceLog(SCls & "." & SMdl & " " & "個人宛メッセージ更新エラー" & "" & ex.ToString(), Nothing)
+            Call TraceLog.WriteTraceLog(wClassName & "." & wMethodName & " " & "個人宛メッセージ更新エラー" & "" & ex.ToString(), Nothing)
             Exit Sub
         End Try
 

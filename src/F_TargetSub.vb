@@ -39,7 +39,7 @@ Public Class F_TargetSub
     ''' Every enabled memo box must be non-empty or the form stays open, whatever started the close;
     ''' disabled boxes are exempt.
     ''' </summary>
-    Private Sub F_TargetSub_Load_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub F_TargetSub_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If TextBox_Memo1.Enabled = True And TextBox_Memo1.Text = "" Then
             e.Cancel = True                                     'DialogResult.Cancel相当
         End If
