@@ -316,9 +316,9 @@ Module Common
             Dim Find_ClientID As Boolean = False
             ' Backgrounds default to white, stored as "R,G,B" text, until a t_config row replaces
             ' them.
-            G_Enters_BGColor = CStr(255) & "," & CStr(255) & "," & CStr(255)
-            G_Exit_BGColor = CStr(255) & "," & CStr(255) & "," & CStr(255)
-            G_Dis_BGColor = CStr(255) & "," & CStr(255) & "," & CStr(255)
+            G_Enters_BGColor = "255,255,255"
+            G_Exit_BGColor = "255,255,255"
+            G_Dis_BGColor = "255,255,255"
             For i = 0 To rs.RecordCount - 1
                 Select Case rs.Fields("KEY1").Value.ToString
                     Case "MAIL"
@@ -487,7 +487,7 @@ Module Common
                                 G_NotEntSendClient = rs.Fields("VALUE1").Value.ToString
                             Case "SEND"
                                 '送信する
-                                G_NotEntSend = CType("FALSE", Boolean)
+                                G_NotEntSend = False
                                 If Not rs.Fields("VALUE1").Value.ToString = "" Then
                                     G_NotEntSend = CType(rs.Fields("VALUE1").Value.ToString, Boolean)
                                 End If
@@ -1280,12 +1280,11 @@ Module Common
         ' Searches by generation and personal ID, and the first match wins. It returns the
         ' position + 1 so that 0 can mean not found: a match in element 2 returns 3. The spare
         ' last slot is never compared.
-        Dim wKey As String = wMemberCode
         Dim bFind As Boolean = False '検索に一致した場合はTrue
         For wIndex = 0 To UBound(G_MemberArray) - 1
             Debug.Print(wIndex & " " & G_MemberArray(wIndex).Generation_Code & " " & G_MemberArray(wIndex).Personal_ID)
             ' Both comparisons are exact and case-sensitive, and both must match.
-            If wGenCode = G_MemberArray(wIndex).Generation_Code And wKey = G_MemberArray(wIndex).Personal_ID Then
+            If wGenCode = G_MemberArray(wIndex).Generation_Code And wMemberCode = G_MemberArray(wIndex).Personal_ID Then
                 bFind = True
                 Exit For
             End If
@@ -2275,9 +2274,7 @@ Module Common
             wTotalMin = tUntil.Days * 24 * 60 + tUntil.Hours * 60 + tUntil.Minutes
             WriteTraceLog(wClassName & "." & wMethodName & "GetRuikeiTime 入室時間:" & wTotalMin)
             Dim wResult As Double
-            ' wTotalMin is already a whole number, so rounding changes nothing; the value only
-            ' becomes a Double.
-            wResult = Math.Round(wTotalMin, 0, MidpointRounding.AwayFromZero)
+            wResult = wTotalMin
             '累積加算値と上限時間を比較
             If Double.Parse(rs.Fields("ruiseki_time").Value.ToString) + wResult >= Double.Parse(rs.Fields("limit_time").Value.ToString) Then
                 '超過時間あり

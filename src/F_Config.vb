@@ -148,7 +148,7 @@ Public Class F_Config
             If wRow.IsNewRow Then Continue For
             Dim wValues(UBound(wColumns)) As Object
             For i As Integer = 0 To UBound(wColumns)
-                Dim wText As String = "" & Convert.ToString(wRow.Cells(i).Value)
+                Dim wText As String = Convert.ToString(wRow.Cells(i).Value)
                 Select Case Split(wColumns(i) & ":", ":")(1)
                     Case "B"
                         wValues(i) = If(wText = "True", "True", "False")

@@ -35,7 +35,7 @@ Public Class F_Message
             RollbackAndClose(CN)
             ' On failure the update is rolled back and logged. The form stays open, so the message
             ' is not marked read.
-            Call TraceLog.WriteTraceLog(wClassName & "." & wMethodName & " " & "個人宛メッセージ更新エラー" & "" & ex.ToString(), Nothing)
+            Call TraceLog.WriteTraceLog(wClassName & "." & wMethodName & " " & "個人宛メッセージ更新エラー" & ex.ToString(), Nothing)
             Exit Sub
         End Try
 

@@ -270,15 +270,12 @@ Public Class F_Parent
         Dim sClass As String = stackTrace.GetFrame(0).GetMethod().ReflectedType.FullName
         Dim sFunc As String = stackTrace.GetFrame(0).GetMethod().Name
 
-        Dim tmp_now As DateTime = Now
         Dim sql1 As String
         Dim adoCN As Connection = Nothing
-        Dim adoRS As Recordset
         Dim ret As Boolean
         Try
 
             adoCN = New ConnectionClass()
-            adoRS = New Recordset()
             Dim From_DateTime As DateTime = System.DateTime.Now
             adoCN.Open(G_cst)
             adoCN.CursorLocation = CursorLocationEnum.adUseClient
@@ -298,7 +295,7 @@ Public Class F_Parent
                         ' The ymd value is built with ToShortDateString, which depends on the
                         ' current culture, so it must match the way T_CALENDAR stores ymd. Single
                         ' quotes are doubled so they stay inside the SQL literal.
-                        sql1 = sql1 & "update t_calendar set Result_FLG = 'TRUE' where GENERATION_CODE='" & Replace(Convert.ToString(wTodayNonEnt(i).Generation_Code), "'", "''") & "' and group_id ='" & Replace(Convert.ToString(wTodayNonEnt(i).Group_Id), "'", "''") & "' and ymd ='" & From_DateTime.ToShortDateString() & "'"
+                        sql1 = sql1 & "update t_calendar set Result_FLG = 'TRUE' where GENERATION_CODE='" & Replace(wTodayNonEnt(i).Generation_Code, "'", "''") & "' and group_id ='" & Replace(wTodayNonEnt(i).Group_Id, "'", "''") & "' and ymd ='" & From_DateTime.ToShortDateString() & "'"
                         Console.Write(sql1 & vbCrLf)
                         WriteTraceLog(sClass & "." & sFunc & " " & sql1, Nothing)
                         ' The calendar is marked only after the mail succeeded. If this update
@@ -318,7 +315,7 @@ Public Class F_Parent
     End Sub
 
     Function MonEntMailSend(Generation_Code, Group_Id) As Boolean
-        'P-23-1 従事者一覧から[未入室]者にメール通知
+        '従事者一覧から[未入室]者にメール通知
         Dim tmp_sql As String
         Dim stackTrace = New StackTrace(False)
         Dim sClass As String = stackTrace.GetFrame(0).GetMethod().ReflectedType.FullName
@@ -326,7 +323,7 @@ Public Class F_Parent
         Dim adoCN As Connection
         Dim adoRS As Recordset
         Dim StructMember(1) As Struct_Member
-        Dim r, c As Integer
+        Dim r As Integer
         Dim ret As Boolean
         Dim wSent As Boolean = False
         Dim idx As Integer
@@ -335,7 +332,6 @@ Public Class F_Parent
         Dim From_DateTime As DateTime = Now
 
         adoCN = New ConnectionClass()
-        adoRS = New Recordset()
 
         Try
 
@@ -391,12 +387,10 @@ Public Class F_Parent
             WriteTraceLog(sClass & "." & sFunc & " " & tmp_sql, Nothing)
 
             adoRS = adoCN.Execute(tmp_sql)
-            c = 0
 
             ' RecordCount can be used as a loop bound here only because the connection uses a
             ' client-side cursor.
             For r = 0 To adoRS.RecordCount - 1
-                c = c + 1
                 ' SearchMember's result is treated as 1-based, hence the idx - 1 below.
                 idx = SearchMember(adoRS.Fields("GENERATION").Value.ToString(), adoRS.Fields("PERSONAL_ID").Value.ToString())
                 StructMember(0) = G_MemberArray(idx - 1)

@@ -90,7 +90,7 @@ Public Class F_Report
             For Each wRow As DataGridViewRow In DataGridView_Report.Rows
                 wCells.Clear()
                 For Each wCell As DataGridViewCell In wRow.Cells
-                    wCells.Add(CsvField("" & Convert.ToString(wCell.Value)))
+                    wCells.Add(CsvField(Convert.ToString(wCell.Value)))
                 Next
                 wLines.Add(String.Join(",", wCells))
             Next

@@ -15,7 +15,7 @@ Public Class F_TargetSelectCode
         ' G_WorkTarget is set only on an exact, case-sensitive match with a registered code.
         Dim targetct As Integer = UBound(G_TargetArray, 1) - 1
 
-        For i = 0 To targetct Step 1
+        For i = 0 To targetct
             If TextBox_Code.Text = G_TargetArray(i).Target_Code Then
                 oktarget = True
                 Exit For
