@@ -47,7 +47,7 @@ Module Common
                     ' This recursive call with Mode 4 drops the menus to the restricted set before
                     ' the check. A wrong password therefore leaves only the flags from
                     ' G_Menu_Setting enabled.
-                    SetMenuAuth(4) '入力回数制限なし
+                    SetMenuAuth(ManagerLevel.e_MANAGER) '入力回数制限なし
                     ' Any matching row counts. RecordCount holds the real count because of the
                     ' client cursor set above.
                     If rs.RecordCount > 0 Then
@@ -62,7 +62,7 @@ Module Common
                 Catch ex As Exception
                     RollbackAndClose(cn)
                     ' On an error the menus are left restricted and the result stays False.
-                    SetMenuAuth(4)
+                    SetMenuAuth(ManagerLevel.e_MANAGER)
                     WriteTraceLog(wClassName & "." & wMethodName & ex.ToString)
                     MsgBox(G_MessageArry(0) & vbCrLf & ex.ToString)
                     Exit Function
@@ -541,11 +541,11 @@ Module Common
             Console.Write(wSQL & vbCrLf)
             WriteTraceLog(wClassName & "." & wMethodName & " " & wSQL)
             rs = cn.Execute(wSQL)
-            If rs.Fields("rec_cnt").Value >= 40 Then
+            If rs.Fields("rec_cnt").Value >= G_MAXTargetNum Then
                 cn.Close()
                 Return True
             End If
-            For i = 0 To 39
+            For i = 0 To G_MAXTargetNum - 1
                 wSQL = ""
                 wSQL = wSQL & "insert into t_target (target_code,Font_NM,Font_SIZE,Font_Color,Font_Bold,Font_Italic,BG_Color,memo1,memo2,memo3,memo4,memo5) "
                 ' Codes are two digits: i = 0 gives "01" and i = 39 gives "40".

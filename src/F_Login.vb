@@ -14,7 +14,7 @@ Public Class F_Login
 
         ' Mode 2 checks the typed password; on failure G_License is reset and the dialog stays
         ' open for another try.
-        If Common.SetMenuAuth(2, TextBoxPassword.Text) = False Then
+        If Common.SetMenuAuth(ManagerLevel.e_privilege, TextBoxPassword.Text) = False Then
             Define.G_License = False
             TraceLog.WriteTraceLog(myClassName & "." & myMethodName & " [F_Login]入力されたパスワードは登録されていません ", Nothing)
             MsgBox(Define.G_MessageArry(1))
@@ -71,7 +71,7 @@ Public Class F_Login
     ''' </summary>
     Private Sub ButtonLogoff_Click(sender As Object, e As EventArgs) Handles ButtonLogoff.Click
         'オペレーターにログオフ
-        Common.SetMenuAuth(0, "MANAGER")
+        Common.SetMenuAuth(ManagerLevel.e_NONE, "MANAGER")
         Me.Close()
     End Sub
 End Class
