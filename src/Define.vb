@@ -196,7 +196,7 @@ Module Define
     Public G_PersonalMessageID As String
     Public G_PersonalMessageGen As String
     Public G_WorkTarget As String
-    Public G_DisREcord As String
+    Public G_DisRecord As String
     Public G_HomePath As String
     Public G_CmdHost As String
     Public G_Clear_Interval As String
@@ -208,12 +208,12 @@ Module Define
     ''' <summary>
     ''' An unassigned Integer is 0, so the mode reads as None until set.
     ''' </summary>
-    Public G_Linit_Mode As Integer '0:None 1:Number of seats 2:Strict
+    Public G_Limit_Mode As Integer '0:なし 1:入室時 (上限に到達) 2:退室時 (上限を超過)
     Public G_Client_Mode As Boolean
     Public G_LoginPass_Mode As Boolean
     Public G_CmdLogin As String
     'TenRuPan
-    Public G_Taget_Cancel As Boolean
+    Public G_Target_Cancel As Boolean
     Public G_Place As String
     Public G_WorkPlace As String 'PlaceCode
     Public G_Targetcode As String

@@ -26,18 +26,18 @@ Public Class F_DisRecord
             Button_DisRecord.Visible = False
             Button_Regist.Visible = True
         End If
-        ' This is cleared on every load, so closing with ESC leaves G_DisREcord empty rather than
+        ' This is cleared on every load, so closing with ESC leaves G_DisRecord empty rather than
         ' holding the previous choice.
-        G_DisREcord = ""
+        G_DisRecord = ""
     End Sub
     Private Sub Button_Exit_Click(sender As Object, e As EventArgs) Handles Button_Exit.Click
-        G_DisREcord = "001"
+        G_DisRecord = "001"
         Me.Close()
         Me.Dispose()
     End Sub
 
     Private Sub Button_DisRecord_Click(sender As Object, e As EventArgs) Handles Button_DisRecord.Click
-        G_DisREcord = "002"
+        G_DisRecord = "002"
         Me.Close()
         Me.Dispose()
     End Sub
@@ -46,7 +46,7 @@ Public Class F_DisRecord
         ' Only 001 and 002 are accepted. Any other text keeps the form open and puts focus back in
         ' the box.
         If TextBox_Code.Text = "001" Or TextBox_Code.Text = "002" Then
-            G_DisREcord = TextBox_Code.Text
+            G_DisRecord = TextBox_Code.Text
             Me.Close()
             Me.Dispose()
         Else

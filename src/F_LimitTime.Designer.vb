@@ -22,24 +22,24 @@ Partial Class F_LimitTime
     'コード エディターを使って変更しないでください。
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.Button_Ragist = New System.Windows.Forms.Button()
+        Me.Button_Regist = New System.Windows.Forms.Button()
         Me.TextBox1 = New System.Windows.Forms.TextBox()
         Me.TextBox2 = New System.Windows.Forms.TextBox()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.SuspendLayout()
         '
-        'Button_Ragist
+        'Button_Regist
         '
-        Me.Button_Ragist.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Button_Ragist.BackColor = System.Drawing.Color.SkyBlue
-        Me.Button_Ragist.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.Button_Ragist.Font = New System.Drawing.Font("Meiryo UI", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.Button_Ragist.Location = New System.Drawing.Point(659, 174)
-        Me.Button_Ragist.Name = "Button_Ragist"
-        Me.Button_Ragist.Size = New System.Drawing.Size(139, 50)
-        Me.Button_Ragist.TabIndex = 149
-        Me.Button_Ragist.Text = "閉じる"
-        Me.Button_Ragist.UseVisualStyleBackColor = False
+        Me.Button_Regist.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.Button_Regist.BackColor = System.Drawing.Color.SkyBlue
+        Me.Button_Regist.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.Button_Regist.Font = New System.Drawing.Font("Meiryo UI", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.Button_Regist.Location = New System.Drawing.Point(659, 174)
+        Me.Button_Regist.Name = "Button_Regist"
+        Me.Button_Regist.Size = New System.Drawing.Size(139, 50)
+        Me.Button_Regist.TabIndex = 149
+        Me.Button_Regist.Text = "閉じる"
+        Me.Button_Regist.UseVisualStyleBackColor = False
         '
         'TextBox1
         '
@@ -77,13 +77,13 @@ Partial Class F_LimitTime
         '
         'F_LimitTime
         '
-        Me.AcceptButton = Me.Button_Ragist
+        Me.AcceptButton = Me.Button_Regist
         Me.ClientSize = New System.Drawing.Size(810, 232)
         Me.ControlBox = False
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.TextBox2)
         Me.Controls.Add(Me.TextBox1)
-        Me.Controls.Add(Me.Button_Ragist)
+        Me.Controls.Add(Me.Button_Regist)
         Me.Name = "F_LimitTime"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.ResumeLayout(False)
@@ -95,7 +95,7 @@ Partial Class F_LimitTime
     Friend WithEvents Timer1 As Timer
     Friend WithEvents TextBox_LimitTime As TextBox
     Friend WithEvents Button_Close As Button
-    Friend WithEvents Button_Ragist As Button
+    Friend WithEvents Button_Regist As Button
     Friend WithEvents TextBox1 As TextBox
     Friend WithEvents TextBox2 As TextBox
     Friend WithEvents Label1 As Label

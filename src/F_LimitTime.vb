@@ -8,7 +8,7 @@ Public Class F_LimitTime
     Private Sub F_LimitTime_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Mode 1 reads text 31 and password 33. Any other mode reads text 32 and password 34. An
         ' empty password hides the entry box.
-        If G_Linit_Mode = 1 Then
+        If G_Limit_Mode = 1 Then
             If G_MessageArry(33) = "" Then
                 TextBox2.Visible = False
                 Label1.Visible = False
@@ -24,21 +24,21 @@ Public Class F_LimitTime
             TextBox1.Text = G_MessageArry(32).Replace("|", vbCrLf)
 
         End If
-        Button_Ragist.Text = G_LabelArry(460)
+        Button_Regist.Text = G_LabelArry(460)
 
     End Sub
 
     Private Sub F_LimitTime_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' A user's close (such as Alt+F4) is refused too until the configured password is typed.
-        Dim wPassword As String = If(G_Linit_Mode = 1, G_MessageArry(33), G_MessageArry(34))
+        Dim wPassword As String = If(G_Limit_Mode = 1, G_MessageArry(33), G_MessageArry(34))
         If e.CloseReason = CloseReason.UserClosing And wPassword <> "" And TextBox2.Text <> wPassword Then
             e.Cancel = True
         End If
     End Sub
 
-    Private Sub Button_Ragist_Click(sender As Object, e As EventArgs) Handles Button_Ragist.Click
+    Private Sub Button_Regist_Click(sender As Object, e As EventArgs) Handles Button_Regist.Click
 
-        If G_Linit_Mode = 1 Then
+        If G_Limit_Mode = 1 Then
             If G_MessageArry(33) = "" Then
                 Me.Close()
                 Me.Dispose()

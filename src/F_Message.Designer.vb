@@ -22,24 +22,24 @@ Partial Class F_Message
     'コード エディターを使って変更しないでください。
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
-        Me.Button_Ragist = New System.Windows.Forms.Button()
+        Me.Button_Regist = New System.Windows.Forms.Button()
         Me.TextBox_Message = New System.Windows.Forms.TextBox()
         Me.TextBox_Name = New System.Windows.Forms.TextBox()
         Me.Label_Message = New System.Windows.Forms.Label()
         Me.SuspendLayout()
         '
-        'Button_Ragist
+        'Button_Regist
         '
-        Me.Button_Ragist.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Button_Ragist.BackColor = System.Drawing.Color.SkyBlue
-        Me.Button_Ragist.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.Button_Ragist.Font = New System.Drawing.Font("Meiryo UI", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.Button_Ragist.Location = New System.Drawing.Point(575, 437)
-        Me.Button_Ragist.Name = "Button_Ragist"
-        Me.Button_Ragist.Size = New System.Drawing.Size(139, 50)
-        Me.Button_Ragist.TabIndex = 145
-        Me.Button_Ragist.Text = "確認"
-        Me.Button_Ragist.UseVisualStyleBackColor = False
+        Me.Button_Regist.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.Button_Regist.BackColor = System.Drawing.Color.SkyBlue
+        Me.Button_Regist.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.Button_Regist.Font = New System.Drawing.Font("Meiryo UI", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.Button_Regist.Location = New System.Drawing.Point(575, 437)
+        Me.Button_Regist.Name = "Button_Regist"
+        Me.Button_Regist.Size = New System.Drawing.Size(139, 50)
+        Me.Button_Regist.TabIndex = 145
+        Me.Button_Regist.Text = "確認"
+        Me.Button_Regist.UseVisualStyleBackColor = False
         '
         'TextBox_Message
         '
@@ -78,7 +78,7 @@ Partial Class F_Message
         '
         'F_Message
         '
-        Me.AcceptButton = Me.Button_Ragist
+        Me.AcceptButton = Me.Button_Regist
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(726, 499)
@@ -86,7 +86,7 @@ Partial Class F_Message
         Me.Controls.Add(Me.Label_Message)
         Me.Controls.Add(Me.TextBox_Name)
         Me.Controls.Add(Me.TextBox_Message)
-        Me.Controls.Add(Me.Button_Ragist)
+        Me.Controls.Add(Me.Button_Regist)
         Me.Name = "F_Message"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.TopMost = True
@@ -95,7 +95,7 @@ Partial Class F_Message
 
     End Sub
 
-    Friend WithEvents Button_Ragist As Button
+    Friend WithEvents Button_Regist As Button
     Friend WithEvents TextBox_Message As TextBox
     Friend WithEvents TextBox_Name As TextBox
     Friend WithEvents Label_Message As Label

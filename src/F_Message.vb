@@ -2,7 +2,7 @@ Imports ADODB
 Imports System.Diagnostics
 
 Public Class F_Message
-    Private Sub Button_Ragist_Click(sender As Object, e As EventArgs) Handles Button_Ragist.Click
+    Private Sub Button_Regist_Click(sender As Object, e As EventArgs) Handles Button_Regist.Click
         '例外処理用
         Dim st As New StackTrace(False)
         ' This handler's class and method name go in front of every trace-log line.
@@ -47,7 +47,7 @@ Public Class F_Message
     Private Sub F_Message_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         'ラベルメッセージ
         Label_Message.Text = G_LabelArry(300)
-        Button_Ragist.Text = G_LabelArry(301)
+        Button_Regist.Text = G_LabelArry(301)
 
         '送信者
         TextBox_Name.Text = G_PersonalMessageName

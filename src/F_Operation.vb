@@ -151,7 +151,7 @@ Public Class F_Operation
             If G_Target_Method Then
                 Dim frm As New F_TargetSelectCode
                 frm.ShowDialog(Me)
-                If G_Taget_Cancel Or G_WorkTarget = "" Then
+                If G_Target_Cancel Or G_WorkTarget = "" Then
                     Label_Result.Text = ""
                     Exit Sub
                 End If
@@ -205,7 +205,7 @@ Public Class F_Operation
         If G_Dis_Enters_Mode Then
             Dim frm As New F_DisRecord
             frm.ShowDialog(Me)
-            If G_DisREcord = "" Then
+            If G_DisRecord = "" Then
                 Label_Result.Text = ""
                 Exit Sub
             End If
@@ -216,7 +216,7 @@ Public Class F_Operation
         ExecuteCommand(cn, "update T_RECORD set Exit_Date = ?, Stamp = ? where Generation_Code = ? and Personal_ID = ? and Record_Date = ? and Enters_Date = ?",
                        wNow, wStamp, wMember.Generation_Code, wMember.Personal_ID, wEnters.Date, wEnters)
         ExecuteCommand(cn, "update T_MEMBER set Total_Stamp = coalesce(Total_Stamp, 0) + ? where Generation_Code = ? and Personal_ID = ?", wStamp, wMember.Generation_Code, wMember.Personal_ID)
-        If G_Dis_Enters_Mode And G_DisREcord = "002" Then
+        If G_Dis_Enters_Mode And G_DisRecord = "002" Then
             ExecuteCommand(cn, "insert into T_DISRECORD (Generation_Code, Personal_ID, Record_Date, Enters_Date, Exit_Date) values (?, ?, ?, ?, ?)",
                            wMember.Generation_Code, wMember.Personal_ID, wEnters.Date, wEnters, wNow)
         End If
@@ -230,7 +230,7 @@ Public Class F_Operation
         Dim wTime As String = wNow.ToString("HH:mm:ss")
         Dim wMode As Integer = If(wIndex = 0, -1, 0)
         If G_Dis_Enters_Mode Then
-            Dim wText As String = "" & If(G_DisREcord = "002", G_Dis_Enters_Message, G_Dis_Exit_Message)
+            Dim wText As String = "" & If(G_DisRecord = "002", G_Dis_Enters_Message, G_Dis_Exit_Message)
             ShowResult(ReplaceMessage(wText, wMember, "O", wDate, wTime, wStay, wStamp, wMode), G_Dis_BGColor, G_Dis_FontSize)
         Else
             ShowResult(ReplaceMessage("" & G_Exit_Message, wMember, "O", wDate, wTime, wStay, wStamp, wMode), G_Exit_BGColor, G_Exit_FontSize)
@@ -252,7 +252,7 @@ Public Class F_Operation
                            wRuikei, wChouka, wMember.Generation_Code, wMember.Personal_ID)
         End If
         If wLimit Then
-            G_Linit_Mode = If(wExit, 2, 1)
+            G_Limit_Mode = If(wExit, 2, 1)
             Dim frm As New F_LimitTime
             frm.ShowDialog(Me)
         End If

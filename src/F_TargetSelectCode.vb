@@ -5,7 +5,7 @@ Public Class F_TargetSelectCode
         ' Reset on load so the caller sees an empty target and no cancel unless a code is matched
         ' or Cancel is pressed.
         G_WorkTarget = ""
-        G_Taget_Cancel = False
+        G_Target_Cancel = False
     End Sub
 
     Private Sub Button_Regist_Click(sender As Object, e As EventArgs) Handles Button_Regist.Click
@@ -29,7 +29,7 @@ Public Class F_TargetSelectCode
 
     Private Sub Button_Exit_Click(sender As Object, e As EventArgs) Handles Button_Exit.Click
         ' Tells the caller Cancel was pressed, as opposed to closing without a matched code.
-        G_Taget_Cancel = True
+        G_Target_Cancel = True
         Me.Close()
         Me.Dispose()
     End Sub

@@ -44,11 +44,11 @@ Public Class OperationDialogTests
         Dim closedWithoutPassword As Boolean = True
         G_MessageArry(34) = "pw"
         WhenShown(Of F_LimitTime)(Sub(d)
-                                      mode = G_Linit_Mode
+                                      mode = G_Limit_Mode
                                       d.Close()
                                       closedWithoutPassword = d.IsDisposed OrElse Not d.Visible
                                       d.TextBox2.Text = "pw"
-                                      d.Button_Ragist.PerformClick()
+                                      d.Button_Regist.PerformClick()
                                   End Sub)
         f.Regist("M001")
         Assert.Equal(2, mode)
@@ -56,8 +56,8 @@ Public Class OperationDialogTests
         Assert.Equal("600", Scalar("cast(ruiseki_time as integer) as v from T_MEMBER where Personal_ID = 'M001'"))
         Assert.Equal("20", Scalar("cast(chouka_time as integer) as v from T_MEMBER where Personal_ID = 'M001'"))
         WhenShown(Of F_LimitTime)(Sub(d)
-                                      mode = G_Linit_Mode
-                                      d.Button_Ragist.PerformClick()
+                                      mode = G_Limit_Mode
+                                      d.Button_Regist.PerformClick()
                                   End Sub)
         f.Regist("M001")
         Assert.Equal(1, mode)
@@ -100,7 +100,7 @@ Public Class OperationDialogTests
         Dim shown As String = Nothing
         WhenShown(Of F_Message)(Sub(d)
                                     shown = d.TextBox_Name.Text & ":" & d.TextBox_Message.Text
-                                    d.Button_Ragist.PerformClick()
+                                    d.Button_Regist.PerformClick()
                                 End Sub)
         f.Regist("M001")
         Assert.Equal("山田 太郎:安全講習を受けてください", shown)
@@ -115,7 +115,7 @@ Public Class OperationDialogTests
         Dim cst As String = G_cst
         UseDatabase(IO.Path.Combine(Root, "none", "BRILADEX.fdb"))
         Try
-            message.Button_Ragist.PerformClick()
+            message.Button_Regist.PerformClick()
             Assert.True(message.Visible)
             Assert.False(GetMember())
         Finally
