@@ -63,6 +63,7 @@ Public Class F_Config
             cn.Close()
             Label_Trial.Text = G_LabelArry(514) & G_TrialDayCount
         Catch ex As Exception
+            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then cn.Close()
             WriteTraceLog(wClassName & "." & wMethodName & " 設定読込エラー" & ex.ToString)
             MsgBox(G_MessageArry(0) & vbCrLf & ex.Message)
         End Try

@@ -338,6 +338,7 @@ Public Class F_Operation
             cn.Close()
             If Not Mail_Send(wMembers, G_DoujiMailSubject, G_DoujiMailBody) Then MsgBox(G_MessageArry(24))
         Catch ex As Exception
+            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then cn.Close()
             WriteTraceLog(wClassName & "." & wMethodName & " 一斉メールエラー" & ex.ToString)
             MsgBox(G_MessageArry(0) & vbCrLf & ex.Message)
         End Try

@@ -63,6 +63,7 @@ Public Class F_Report
             Next
             cn.Close()
         Catch ex As Exception
+            If cn.State = ADODB.ObjectStateEnum.adStateOpen Then cn.Close()
             WriteTraceLog(wClassName & "." & wMethodName & " レポートエラー" & ex.ToString)
             MsgBox(G_MessageArry(0) & vbCrLf & ex.Message)
         End Try
