@@ -24,7 +24,7 @@ Public Class ReportTests
     End Sub
 
     Private Function Row(ByVal r As Integer) As String
-        Return String.Join(",", f.DataGridView_Report.Rows(r).Cells.Cast(Of DataGridViewCell)().Select(Function(c) "" & Convert.ToString(c.Value)))
+        Return String.Join(",", f.DataGridView_Report.Rows(r).Cells.Cast(Of DataGridViewCell)().Select(Function(c) Convert.ToString(c.Value)))
     End Function
 
     <Fact>
